@@ -838,7 +838,7 @@ Public Class frmImportaCSV
                         Case "2"
                             dato(4) = "2 - Cancellazione di un precedente trasferimento di beni (per beni tornati al mittente)"
                         Case "3"
-                            dato(4) = "3 - Cancellazione di un precedente trasferimento di beni che sono stati spediti ad altro soggetto (in questa evenienza occorre indicare gli estremi del soggetto nelle colonne 5 e 6 del modello INTRA-1 Sexies)"
+                            dato(4) = "3 - Cancellazione di un precedente trasferimento di beni che sono stati spediti ad altro soggetto (in questa evenienza occorre indicare gli estremi del soggetto nelle colonne 5 e 6 del modello INTRA-1 Sexsies)"
                         Case Else
                             dato(4) = ""
                     End Select

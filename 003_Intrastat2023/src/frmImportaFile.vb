@@ -793,14 +793,14 @@ Public Class frmImportaFile
                                                 aDati(9) = Trim(Mid(RigaFile, 34, 2))
                                                 aDati(10) = Trim(Mid(RigaFile, 36, 12))
                                                 aDati(11) = Trim(Mid(RigaFile, 48, 1))
+                                                aDati(12) = Trim(Mid(RigaFile, 49, 13))
+                                                aDati(13) = Trim(Mid(RigaFile, 62, 13))
+                                                aDati(14) = Trim(Mid(RigaFile, 75, 1))
+                                                aDati(15) = Trim(Mid(RigaFile, 76, 8))
 
                                                 Select Case PeriodicitàFlusso
                                                     Case "M"
                                                         'Modello mensile
-                                                        aDati(12) = Trim(Mid(RigaFile, 49, 13))
-                                                        aDati(13) = Trim(Mid(RigaFile, 62, 13))
-                                                        aDati(14) = Trim(Mid(RigaFile, 75, 1))
-                                                        aDati(15) = Trim(Mid(RigaFile, 76, 8))
                                                         aDati(16) = Trim(Mid(RigaFile, 84, 13))
 
                                                     Case Else
@@ -1167,7 +1167,7 @@ Public Class frmImportaFile
                                                 aDati(8) = Trim(Mid(RigaFile, 43, 1))
                                                 aDati(9) = Trim(Mid(RigaFile, 44, 2))
                                                 aDati(10) = Trim(Mid(RigaFile, 46, 12))
-                                                MyR.Open("SELECT * FROM M_INTRA_1_QUATER", basModulo.Base, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockPessimistic)
+                                                MyR.Open("SELECT * FROM M_INTRA_1_SEXSIES", basModulo.Base, CursorTypeEnum.adOpenForwardOnly, LockTypeEnum.adLockPessimistic)
                                                 MyR.AddNew()
                                                 MyR.Fields("ID").Value = IDTestata
                                                 MyR.Fields("CodiceAna").Value = DatiFiscali(0)
@@ -1175,15 +1175,15 @@ Public Class frmImportaFile
                                                 MyR.Fields("PERIODO").Value = PeriodoFlusso
                                                 MyR.Fields("C01PROGRESSIVO").Value = CLng(aDati(5))
                                                 MyR.Fields("C02STATO").Value = aDati(6)
-                                                Select Case aDati(7)
+                                                Select Case aDati(8)
                                                     Case "1"
-                                                        aDati(7) = "1 - Trasferimento di beni"
+                                                        aDati(8) = "1 - Trasferimento di beni"
                                                     Case "2"
-                                                        aDati(7) = "2 - Cancellazione di un precedente trasferimento di beni (per beni tornati al mittente)"
-                                                    Case ""
-                                                        aDati(7) = "3 - Cancellazione di un precedente trasferimento di beni che sono stati spediti ad altro soggetto (in questa evenienza occorre indicare gli estremi del soggetto nelle colonne 5 e 6 del modello INTRA-1 Sexies)"
+                                                        aDati(8) = "2 - Cancellazione di un precedente trasferimento di beni (per beni tornati al mittente)"
+                                                    Case "3"
+                                                        aDati(8) = "3 - Cancellazione di un precedente trasferimento di beni che sono stati spediti ad altro soggetto (in questa evenienza occorre indicare gli estremi del soggetto nelle colonne 5 e 6 del modello INTRA-1 Sexsies)"
                                                     Case Else
-                                                        aDati(7) = ""
+                                                        aDati(8) = ""
                                                 End Select
                                                 MyR.Fields("C03CODICEIVA").Value = aDati(7)
                                                 MyR.Fields("C04TIPOOPERAZIONE").Value = aDati(8)

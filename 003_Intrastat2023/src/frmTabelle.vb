@@ -19,6 +19,8 @@ Public Class frmTabelle
         Tabella = rtTabella
         NCampi = rtNCampi
         LunghezzaCodice = rtLunghezzaCodice
+        ' Un elenco già aperto viene ricaricato con la nuova tabella.
+        If Visible Then frmTabelle_Load(Me, EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -116,7 +118,7 @@ Public Class frmTabelle
         If Trim(txtDato0.Text) <> "" Then
             If MsgBox("Confermi eliminazione?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, Me.Text) = MsgBoxResult.Yes Then
                 ' The keys here match Salva: state and VAT code for ANA_CLI_FOR, ID for
-                ' NOMENCLATURA_COMBINATA, CODICE for every other table.
+                ' NOMENCLATURA_COMBINATA, CODICE_A and CODICE_B for NATURA_TRANS_B, CODICE for every other table.
                 If Tabella = "ANA_CLI_FOR" Then
                     Base.Execute("DELETE * FROM [ANA_CLI_FOR] WHERE CODICESTATO='" & TestoSql(txtDato0.Text) & "' AND CODICEIVA='" & TestoSql(txtDato2.Text) & "'")
 
@@ -124,6 +126,13 @@ Public Class frmTabelle
                     Base.Execute("DELETE * FROM [NOMENCLATURA_COMBINATA] WHERE ID=" & lblID.Text & "")
                     ' "0" means no record is loaded.
                     lblID.Text = "0"
+                ElseIf Tabella = "NATURA_TRANS_B" Then
+                    Dim Comando As New ADODB.Command
+                    Comando.ActiveConnection = Base
+                    Comando.CommandText = "DELETE * FROM [NATURA_TRANS_B] WHERE CODICE_A=? AND CODICE_B=?"
+                    Comando.Parameters.Append(Comando.CreateParameter("CODICE_A", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, txtDato0.Text))
+                    Comando.Parameters.Append(Comando.CreateParameter("CODICE_B", DataTypeEnum.adVarWChar, ParameterDirectionEnum.adParamInput, 255, txtDato2.Text))
+                    Comando.Execute()
                 Else
                     Base.Execute("DELETE * FROM [" & Tabella & "] WHERE CODICE='" & TestoSql(txtDato0.Text) & "'")
                 End If

@@ -1,0 +1,41 @@
+' Stands in for the enums of the ADODB COM library (ADO), with the values ADO gives them.
+Namespace ADODB
+
+    Public Enum CursorTypeEnum
+        adOpenUnspecified = -1
+        adOpenForwardOnly = 0
+        adOpenKeyset = 1
+        adOpenDynamic = 2
+        adOpenStatic = 3
+    End Enum
+
+    Public Enum LockTypeEnum
+        adLockUnspecified = -1
+        adLockReadOnly = 1
+        adLockPessimistic = 2
+        adLockOptimistic = 3
+        adLockBatchOptimistic = 4
+    End Enum
+
+    Public Enum CursorLocationEnum
+        adUseServer = 2
+        adUseClient = 3
+    End Enum
+
+    Public Enum DataTypeEnum
+        adSmallInt = 2
+        adInteger = 3
+        adSingle = 4
+        adDouble = 5
+        adDate = 7
+        adBoolean = 11
+        adVariant = 12
+        adBigInt = 20
+        adVarWChar = 202
+    End Enum
+
+    Public Enum ParameterDirectionEnum
+        adParamInput = 1
+    End Enum
+
+End Namespace
