@@ -10,11 +10,10 @@ Partial Public Class clsCreaModelliDev
   Public Sub CreaIntra2Allegato3(ByVal Dato() As String)
     On Error GoTo Err_Report
 
-    ' The method prints nothing and saves nothing when Dato(99) is Nothing or empty. Index 99 is
-    ' the value drawn at x 730 on the seventh detail row, so that single cell decides whether the
-    ' whole annex is produced.
-    If Dato(99) Is Nothing Then Exit Sub
-    If Len(Dato(99)) = 0 Then Exit Sub
+    ' The method prints nothing and saves nothing when Dato(17), where IniziaStampa puts the
+    ' first row's progressive, is Nothing or empty, as every other detail page checks.
+    If Dato(17) Is Nothing Then Exit Sub
+    If Len(Dato(17)) = 0 Then Exit Sub
 
     Dim nY As Short
     Dim nX As Short

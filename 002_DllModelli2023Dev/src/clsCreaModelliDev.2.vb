@@ -32,10 +32,10 @@ Partial Public Class clsCreaModelliDev
         Dim ValEleIntra1Allegato4(117) As String
         Dim ValEleIntra1Allegato5(157) As String
         Dim ValEleIntra1Allegato6(79) As String
-        Dim ValEleIntra2Allegato1(177) As String
+        Dim ValEleIntra2Allegato1(209) As String
         Dim ValEleIntra2Allegato2(138) As String
         Dim ValEleIntra2Allegato3(130) As String
-        Dim ValEleIntra2Allegato5(167) As String
+        Dim ValEleIntra2Allegato5(242) As String
 
         ' A new PdfDocumentProcessor is created for every call, before any Crea method runs.
         PDFPrincipale = New PdfDocumentProcessor
@@ -936,8 +936,8 @@ Partial Public Class clsCreaModelliDev
                         Incremento = 1
                         While Rs.EOF = False
                             ' The stride is 16 cells per row: slot = 17 + (Incremento - 1) * 16.
-                            ' Row 10 starts at 161 and ends at 176, and the total goes in 177, the
-                            ' array's upper bound.
+                            ' Row 10 starts at 161 and ends at 176, and the total goes in 177. The
+                            ' array reaches 209, the last cell CreaIntra2Allegato2 reads.
                             Select Case Incremento
                                 Case "1"
                                     IndiceMaschera = 17
@@ -1361,8 +1361,8 @@ Partial Public Class clsCreaModelliDev
         Else
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             frmProg.Refresh()
-            ' Only the cover page is produced on this path.
-            CreaIntra1Allegato1(ValEleFrontespizio)
+            ' Only the cover page is produced on this path, INTRA-2's for TIPO "A".
+            If TipoModelloIntra = "INTRA2" Then CreaIntra2Allegato1(ValEleFrontespizio) Else CreaIntra1Allegato1(ValEleFrontespizio)
         End If
 ' Every normal exit passes here, including the early exit after the template check. Base is
 ' released only after all recordsets have been closed.

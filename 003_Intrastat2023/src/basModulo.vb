@@ -557,4 +557,39 @@ FineControllo:
 
     End Sub
 
+    ''' <summary>
+    ''' Copies the recordset's columns (same order and types) and its rows, from the current one to the
+    ''' end, into the named table of the data set, creating it when missing, as
+    ''' OleDbDataAdapter.Fill did with a recordset. The rows come in unchanged, so Delete marks them.
+    ''' </summary>
+    Public Sub RiempiDataSet(ds As DataSet, rs As ADODB.Recordset, Tabella As String)
+        Dim Dt As DataTable = ds.Tables(Tabella), i As Integer
+        If Dt Is Nothing Then Dt = ds.Tables.Add(Tabella)
+        For i = 0 To rs.Fields.Count - 1
+            If Not Dt.Columns.Contains(rs.Fields(i).Name) Then Dt.Columns.Add(rs.Fields(i).Name, TipoColonna(rs.Fields(i).Type))
+        Next
+        Do Until rs.EOF
+            Dim Riga As DataRow = Dt.NewRow
+            For i = 0 To rs.Fields.Count - 1
+                Riga(rs.Fields(i).Name) = rs.Fields(i).Value
+            Next
+            Dt.Rows.Add(Riga)
+            Riga.AcceptChanges()
+            rs.MoveNext()
+        Loop
+    End Sub
+    Private Function TipoColonna(Tipo As ADODB.DataTypeEnum) As Type
+        Select Case Tipo
+            Case ADODB.DataTypeEnum.adVarWChar : Return GetType(String)
+            Case ADODB.DataTypeEnum.adBoolean : Return GetType(Boolean)
+            Case ADODB.DataTypeEnum.adDate : Return GetType(Date)
+            Case ADODB.DataTypeEnum.adDouble : Return GetType(Double)
+            Case ADODB.DataTypeEnum.adSingle : Return GetType(Single)
+            Case ADODB.DataTypeEnum.adBigInt : Return GetType(Long)
+            Case ADODB.DataTypeEnum.adInteger : Return GetType(Integer)
+            Case ADODB.DataTypeEnum.adSmallInt : Return GetType(Short)
+            Case Else : Return GetType(Object)
+        End Select
+    End Function
+
 End Module

@@ -405,7 +405,6 @@ Partial Class frmINTRA1Quinquies
         '
         'cmdOK
         '
-        Me.cmdOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.cmdOK.Location = New System.Drawing.Point(12, 383)
         Me.cmdOK.Name = "cmdOK"
         Me.cmdOK.Size = New System.Drawing.Size(93, 30)
@@ -414,7 +413,6 @@ Partial Class frmINTRA1Quinquies
         '
         'cmdCancel
         '
-        Me.cmdCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmdCancel.Location = New System.Drawing.Point(111, 383)
         Me.cmdCancel.Name = "cmdCancel"

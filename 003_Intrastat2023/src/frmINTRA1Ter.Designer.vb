@@ -219,12 +219,12 @@ Partial Class frmINTRA1Ter
         '
         'cmbDato7
         '
-        Me.cmbDato7.EditValue = "+"
         Me.cmbDato7.Location = New System.Drawing.Point(229, 165)
         Me.cmbDato7.Name = "cmbDato7"
         Me.cmbDato7.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
         Me.cmbDato7.Properties.Items.AddRange(New Object() {"+", "-"})
         Me.cmbDato7.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
+        Me.cmbDato7.EditValue = "+"
         Me.cmbDato7.Size = New System.Drawing.Size(43, 20)
         Me.cmbDato7.TabIndex = 16
         '
@@ -352,7 +352,6 @@ Partial Class frmINTRA1Ter
         '
         'cmdOK
         '
-        Me.cmdOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.cmdOK.Location = New System.Drawing.Point(12, 305)
         Me.cmdOK.Name = "cmdOK"
         Me.cmdOK.Size = New System.Drawing.Size(93, 30)
@@ -361,7 +360,6 @@ Partial Class frmINTRA1Ter
         '
         'cmdCancel
         '
-        Me.cmdCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmdCancel.Location = New System.Drawing.Point(111, 305)
         Me.cmdCancel.Name = "cmdCancel"

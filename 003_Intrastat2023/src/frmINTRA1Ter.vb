@@ -228,7 +228,7 @@ Errore:
         If Trim(txtDato5.Text) <> "" And Trim(txtDato6.Text) <> "" Then
             Rec.Open("SELECT DENOMINAZIONE FROM [ANA_CLI_FOR] WHERE CODICESTATO='" & FmtSQLPar(txtDato5.Text) & "' AND CODICEIVA='" & FmtSQLPar(txtDato6.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             If Not Rec.EOF Then
-                If Not IsDBNull(Rec("DENOMINAZIONE").Value) Then txtDenominazione.Text = Rec("DENOMINAZIONE").Value
+                If Not IsDBNull(Rec.Fields("DENOMINAZIONE").Value) Then txtDenominazione.Text = Rec.Fields("DENOMINAZIONE").Value
             End If
             Rec.Close()
             If ControlloCodiceIVAEuropeo(txtDato5.Text, txtDato6.Text) = False Then

@@ -264,7 +264,7 @@ Errore:
         If Trim(txtDato6.Text) <> "" And Trim(txtDato7.Text) <> "" Then
             Rec.Open("SELECT DENOMINAZIONE FROM [ANA_CLI_FOR] WHERE CODICESTATO='" & FmtSQLPar(txtDato6.Text) & "' AND CODICEIVA='" & FmtSQLPar(txtDato7.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             If Not Rec.EOF Then
-                If Not IsDBNull(Rec("DENOMINAZIONE").Value) Then txtDenominazione.Text = Rec("DENOMINAZIONE").Value
+                If Not IsDBNull(Rec.Fields("DENOMINAZIONE").Value) Then txtDenominazione.Text = Rec.Fields("DENOMINAZIONE").Value
             End If
             Rec.Close()
             If ControlloCodiceIVAEuropeo(txtDato6.Text, txtDato7.Text) = False Then

@@ -466,7 +466,7 @@ Public Class frmImportaCSV
                 If Trim(dato(4)) = "2023" Then dato(4) = "23"
                 ' An empty or non-numeric year becomes "23". Otherwise only the last two
                 ' characters are kept, so "2024" gives "24" and "5" stays "5".
-                dato(4) = Right(dato(4), 2)
+                dato(4) = Strings.Right(dato(4), 2)
                 '------------------
                 dato(5) = TogliSpazi(Mid(csvFile.GetCell(Indice, i), 1, 2))
                 i = i + 1
@@ -683,7 +683,7 @@ Public Class frmImportaCSV
                 If Trim(dato(3)) = "2023" Then dato(3) = "23"
                 ' The year follows the same rule as in Intra 1 ter: empty or non-numeric gives
                 ' "23", otherwise the last two characters are kept.
-                dato(3) = Right(dato(3), 2)
+                dato(3) = Strings.Right(dato(3), 2)
                 '----------------
                 dato(4) = Trim(csvFile.GetCell(Indice, i))
                 i = i + 1
@@ -1035,7 +1035,7 @@ Public Class frmImportaCSV
                 If IsNumeric(dato(4)) = False Then dato(4) = "23"
                 If Trim(dato(4)) = "2023" Then dato(4) = "23"
                 ' The year follows the same rule: "2025" gives "25", and an empty cell gives "23".
-                dato(4) = Right(dato(4), 2)
+                dato(4) = Strings.Right(dato(4), 2)
                 '------------------
                 dato(5) = TogliSpazi(Trim(Mid(csvFile.GetCell(Indice, i), 1, 2)))
                 i = i + 1
@@ -1263,7 +1263,7 @@ Public Class frmImportaCSV
                 If IsNumeric(dato(3)) = False Then dato(3) = "23"
                 If Trim(dato(3)) = "2023" Then dato(3) = "23"
                 ' The year follows the same rule as the other quinquies and ter models.
-                dato(3) = Right(dato(3), 2)
+                dato(3) = Strings.Right(dato(3), 2)
                 '----------------
                 dato(4) = Trim(csvFile.GetCell(Indice, i))
                 i = i + 1

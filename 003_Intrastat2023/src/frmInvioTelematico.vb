@@ -367,7 +367,7 @@ L0:
                                     ' and that digit comes back as a letter from LNeg, keeping 13
                                     ' positions like the positive branch. Example: -1234 gives the
                                     ' digits 123 followed by "t".
-                                    record(17) = FormattaNumero(Left(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1), Len(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1)) - 1), 12) & LNeg(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1))
+                                    record(17) = FormattaNumero(Strings.Left(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1), Len(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1)) - 1), 12) & LNeg(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1))
                                 Else
                                     record(17) = FormattaNumero(RSModelli.Fields("AMMONTARERIGHE2").Value, 13)
                                 End If
@@ -547,9 +547,9 @@ L0:
 
                                         'QUADRO A_QUATER MODE ROGAZIONE
 
-                                        record(12) = FormattaStringa(Left(RSModelli2.Fields("C08MODEROGAZIONE").Value, 1), 1)
+                                        record(12) = FormattaStringa(Strings.Left(RSModelli2.Fields("C08MODEROGAZIONE").Value, 1), 1)
                                         'QUADRO A_QUATER MODE INCASSO
-                                        record(13) = FormattaStringa(Left(RSModelli2.Fields("C09MODINCASSO").Value, 1), 1)
+                                        record(13) = FormattaStringa(Strings.Left(RSModelli2.Fields("C09MODINCASSO").Value, 1), 1)
                                         'QUADRO A_QUATER PAESE PAGAMENTO
                                         record(14) = FormattaStringa(RSModelli2.Fields("C10PAESEPAG").Value, 2)
 
@@ -603,10 +603,10 @@ L0:
                                         End If
 
                                         'QUADRO A_QUINQUIES MODE ROGAZIONE
-                                        record(16) = FormattaStringa(Left(RSModelli2.Fields("C12MODEROGAZIONE").Value, 1), 1)
+                                        record(16) = FormattaStringa(Strings.Left(RSModelli2.Fields("C12MODEROGAZIONE").Value, 1), 1)
 
                                         'QUADRO A_QUINQUIES MODE INCASSO
-                                        record(17) = FormattaStringa(Left(RSModelli2.Fields("C13MODINCASSO").Value, 1), 1)
+                                        record(17) = FormattaStringa(Strings.Left(RSModelli2.Fields("C13MODINCASSO").Value, 1), 1)
                                         'QUADRO A_QUINQUIES PAESE PAGAMENTO
                                         record(18) = FormattaStringa(RSModelli2.Fields("C14PAESEPAG").Value, 2)
 
@@ -801,9 +801,9 @@ L0:
                                             End If
 
                                             'QUADRO 2_QUATER MODE ROGAZIONE
-                                            record(13) = FormattaStringa(Left(RSModelli2.Fields("C09MODEROGAZIONE").Value, 1), 1)
+                                            record(13) = FormattaStringa(Strings.Left(RSModelli2.Fields("C09MODEROGAZIONE").Value, 1), 1)
                                             'QUADRO 2_QUATER MODE INCASSO
-                                            record(14) = FormattaStringa(Left(RSModelli2.Fields("C10MODINCASSO").Value, 1), 1)
+                                            record(14) = FormattaStringa(Strings.Left(RSModelli2.Fields("C10MODINCASSO").Value, 1), 1)
                                             'QUADRO 2_QUATER PAESE PAGAMENTO
                                             record(15) = FormattaStringa(RSModelli2.Fields("C11PAESEPAG").Value, 2)
 
@@ -867,9 +867,9 @@ L0:
                                             End If
 
                                             'QUADRO 2_QUINQUIES MODE ROGAZIONE
-                                            record(17) = FormattaStringa(Left(RSModelli2.Fields("C13MODEROGAZIONE").Value, 1), 1)
+                                            record(17) = FormattaStringa(Strings.Left(RSModelli2.Fields("C13MODEROGAZIONE").Value, 1), 1)
                                             'QUADRO 2_QUINQUIES MODE INCASSO
-                                            record(18) = FormattaStringa(Left(RSModelli2.Fields("C14MODINCASSO").Value, 1), 1)
+                                            record(18) = FormattaStringa(Strings.Left(RSModelli2.Fields("C14MODINCASSO").Value, 1), 1)
                                             'QUADRO 2_QUINQUIES PAESE PAGAMENTO
                                             record(19) = FormattaStringa(RSModelli2.Fields("C15PAESEPAG").Value, 2)
 
@@ -941,7 +941,7 @@ L0:
     Private Function LNeg(Numero As String) As String
 
         LNeg = "p"
-        Select Case Right(Numero, 1)
+        Select Case Strings.Right(Numero, 1)
             Case "0"
                 LNeg = "p"
             Case "1"
@@ -1063,7 +1063,7 @@ L0:
     Private Function FormattaStringa(Stringa As String, Lung As Integer) As String
         Dim NBlanc As Integer = 0
         If Len(Stringa) > Lung Then
-            Stringa = Left(Stringa, Lung)
+            Stringa = Strings.Left(Stringa, Lung)
         End If
         NBlanc = Lung - Len(Stringa)
         FormattaStringa = Stringa & Space(NBlanc)

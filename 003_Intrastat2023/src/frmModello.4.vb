@@ -159,7 +159,7 @@ Partial Public Class frmModello
 
             ' Fill runs even when the section is empty, so the grid is always bound to a table for
             ' this section.
-            dtaBis2aa.Fill(Me.dsBis, rs2aa, "M_INTRA_1_BIS")
+            RiempiDataSet(Me.dsBis, rs2aa, "M_INTRA_1_BIS")
             GridControlBis.DataSource = dsBis
             GridControlBis.DataMember = "M_INTRA_1_BIS"
             GridViewBis.BestFitColumns()
@@ -197,7 +197,7 @@ Partial Public Class frmModello
 
             End If
             Dim dtaTer2a As New System.Data.OleDb.OleDbDataAdapter
-            dtaTer2a.Fill(Me.dsTer, rs2a, "M_INTRA_1_TER")
+            RiempiDataSet(Me.dsTer, rs2a, "M_INTRA_1_TER")
             GridControlTer.DataSource = dsTer
             GridControlTer.DataMember = "M_INTRA_1_TER"
             GridViewTer.BestFitColumns()
@@ -219,7 +219,7 @@ Partial Public Class frmModello
 
             End If
             Dim dtaQuater2b As New System.Data.OleDb.OleDbDataAdapter
-            dtaQuater2b.Fill(Me.dsQuater, rs2b, "M_INTRA_1_QUATER")
+            RiempiDataSet(Me.dsQuater, rs2b, "M_INTRA_1_QUATER")
             GridControlQuater.DataSource = dsQuater
             GridControlQuater.DataMember = "M_INTRA_1_QUATER"
             GridViewQuater.BestFitColumns()
@@ -244,7 +244,7 @@ Partial Public Class frmModello
 
             End If
             Dim dtaQuiquies2c As New System.Data.OleDb.OleDbDataAdapter
-            dtaQuiquies2c.Fill(Me.dsQuiquies, rs2c, "M_INTRA_1_QUINQUIES")
+            RiempiDataSet(Me.dsQuiquies, rs2c, "M_INTRA_1_QUINQUIES")
             GridControlQuinquies.DataSource = dsQuiquies
             GridControlQuinquies.DataMember = "M_INTRA_1_QUINQUIES"
             GridViewQuinquies.BestFitColumns()
@@ -260,7 +260,7 @@ Partial Public Class frmModello
                 Me.TabNavigationPage5.Caption = "Mod. INTRA-1 Sexsies (" & rs2d.RecordCount & ")"
             End If
             Dim dtaSexsies2d As New System.Data.OleDb.OleDbDataAdapter
-            dtaSexsies2d.Fill(Me.dsSexsies, rs2d, "M_INTRA_1_SEXSIES")
+            RiempiDataSet(Me.dsSexsies, rs2d, "M_INTRA_1_SEXSIES")
             GridControlSexsies.DataSource = dsSexsies
             GridControlSexsies.DataMember = "M_INTRA_1_SEXSIES"
             GridViewSexsies.BestFitColumns()
@@ -285,7 +285,7 @@ Partial Public Class frmModello
                 rs1.Close()
             End If
             Dim dtaBis3aa As New System.Data.OleDb.OleDbDataAdapter
-            dtaBis3aa.Fill(Me.dsBis, rs3aa, "M_INTRA_2_BIS")
+            RiempiDataSet(Me.dsBis, rs3aa, "M_INTRA_2_BIS")
             GridControlBis.DataSource = dsBis
             GridControlBis.DataMember = "M_INTRA_2_BIS"
             GridViewBis.BestFitColumns()
@@ -318,7 +318,7 @@ Partial Public Class frmModello
 
             End If
             Dim dtaTer3a As New System.Data.OleDb.OleDbDataAdapter
-            dtaTer3a.Fill(Me.dsTer, rs3a, "M_INTRA_2_TER")
+            RiempiDataSet(Me.dsTer, rs3a, "M_INTRA_2_TER")
             GridControlTer.DataSource = dsTer
             GridControlTer.DataMember = "M_INTRA_2_TER"
             GridViewTer.BestFitColumns()
@@ -340,7 +340,7 @@ Partial Public Class frmModello
                 rs1.Close()
             End If
             Dim dtaQuater3b As New System.Data.OleDb.OleDbDataAdapter
-            dtaQuater3b.Fill(Me.dsQuater, rs3b, "M_INTRA_2_QUATER")
+            RiempiDataSet(Me.dsQuater, rs3b, "M_INTRA_2_QUATER")
             GridControlQuater.DataSource = dsQuater
             GridControlQuater.DataMember = "M_INTRA_2_QUATER"
             GridViewQuater.BestFitColumns()
@@ -362,7 +362,7 @@ Partial Public Class frmModello
                 rs1.Close()
             End If
             Dim dtaQuiquies3c As New System.Data.OleDb.OleDbDataAdapter
-            dtaQuiquies3c.Fill(Me.dsQuiquies, rs3c, "M_INTRA_2_QUINQUIES")
+            RiempiDataSet(Me.dsQuiquies, rs3c, "M_INTRA_2_QUINQUIES")
             GridControlQuinquies.DataSource = dsQuiquies
             GridControlQuinquies.DataMember = "M_INTRA_2_QUINQUIES"
             GridViewQuinquies.BestFitColumns()

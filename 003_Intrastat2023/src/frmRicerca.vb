@@ -37,7 +37,7 @@ Public Class frmRicerca
             Case "NOMENCLATURA_COMBINATA"
                 Cursor.Current = Cursors.WaitCursor
                 RecordsetRicerca.Open("SELECT CODICE, DESCRIZIONE, FULLTEXT FROM NOMENCLATURA_COMBINATA ORDER BY ID", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "NOMENCLATURA_COMBINATA")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "NOMENCLATURA_COMBINATA")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "NOMENCLATURA_COMBINATA"
                 ' FULLTEXT is loaded into the data set but not shown.
@@ -46,49 +46,49 @@ Public Class frmRicerca
             Case "PAESI_INTERNAZIONALI"
                 Text = "Tabella Stati"
                 RecordsetRicerca.Open("SELECT * FROM [PAESI_INTERNAZIONALI] ORDER BY CODICE", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "PAESI_INTERNAZIONALI")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "PAESI_INTERNAZIONALI")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "PAESI_INTERNAZIONALI"
                 GridViewRicerca.BestFitColumns()
             Case "STATO"
                 Text = "Tabella Stati UE"
                 RecordsetRicerca.Open("SELECT * FROM [STATO] ORDER BY CODICE", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "STATO")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "STATO")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "STATO"
                 GridViewRicerca.BestFitColumns()
             Case "PROVINCE"
                 Text = "Tabella Province Italiane"
                 RecordsetRicerca.Open("SELECT * FROM [PROVINCE] ORDER BY CODICE", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "PROVINCE")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "PROVINCE")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "PROVINCE"
                 GridViewRicerca.BestFitColumns()
             Case "SEZIONI_DOGANALI"
                 Text = "Sezioni doganali"
                 RecordsetRicerca.Open("SELECT * FROM [SEZIONI_DOGANALI] ORDER BY CODICE", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "SEZIONI_DOGANALI")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "SEZIONI_DOGANALI")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "SEZIONI_DOGANALI"
                 GridViewRicerca.BestFitColumns()
             Case "MODO_TRASP"
                 Text = "Tabella Modo di trasporto"
                 RecordsetRicerca.Open("SELECT * FROM [MODO_TRASP] ORDER BY CODICE", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "MODO_TRASP")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "MODO_TRASP")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "MODO_TRASP"
                 GridViewRicerca.BestFitColumns()
             Case "COND_CONS"
                 Text = "Tabella Condizioni di consegna"
                 RecordsetRicerca.Open("SELECT * FROM [COND_CONS] ORDER BY CODICE", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "COND_CONS")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "COND_CONS")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "COND_CONS"
                 GridViewRicerca.BestFitColumns()
             Case "NATURA_TRANS_A"
                 Text = "Tabella Natura della transazione A"
                 RecordsetRicerca.Open("SELECT CODICE, DESCRIZIONE  FROM [NATURA_TRANS_A] ORDER BY CODICE", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "NATURA_TRANS_A")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "NATURA_TRANS_A")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "NATURA_TRANS_A"
                 GridViewRicerca.Columns("CODICE").Caption = "Codice"
@@ -100,7 +100,7 @@ Public Class frmRicerca
                 If cParametro <> "" Then
                     ' Apostrophes are doubled so the value stays inside the quoted SQL literal.
                     RecordsetRicerca.Open("SELECT CODICE_A, CODICE_B, DESCRIZIONE  FROM [NATURA_TRANS_B] WHERE CODICE_A='" & Replace(cParametro, "'", "''") & "' ORDER BY CODICE_B", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                    DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "NATURA_TRANS_B")
+                    RiempiDataSet(DataSetRicerca, RecordsetRicerca, "NATURA_TRANS_B")
                     GridControlRicerca.DataSource = DataSetRicerca
                     GridControlRicerca.DataMember = "NATURA_TRANS_B"
                     GridViewRicerca.Columns("CODICE_A").Caption = "Codice A"
@@ -111,7 +111,7 @@ Public Class frmRicerca
             Case "CODICE_SERVIZIO"
                 Text = "Tabella Codici servizio"
                 RecordsetRicerca.Open("SELECT * FROM [CODICE_SERVIZIO] ORDER BY CODICE", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "CODICE_SERVIZIO")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "CODICE_SERVIZIO")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "CODICE_SERVIZIO"
                 GridControlRicerca.RefreshDataSource()
@@ -121,7 +121,7 @@ Public Class frmRicerca
             Case "ANA_CLI_FOR"
                 Text = "Anagrafiche"
                 RecordsetRicerca.Open("SELECT CODICESTATO, CODICEIVA, DENOMINAZIONE FROM [ANA_CLI_FOR] ORDER BY DENOMINAZIONE", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "ANA_CLI_FOR")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "ANA_CLI_FOR")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "ANA_CLI_FOR"
                 GridViewRicerca.Columns("CODICESTATO").Caption = "Codice Stato"
@@ -133,7 +133,7 @@ Public Class frmRicerca
                 ' GROUP BY folds repeated delegate pairs into one row. Rows with an empty
                 ' DelegatoPartitaIVA are excluded.
                 RecordsetRicerca.Open("SELECT DelegatoPartitaIVA, DelegatoRagioneSociale FROM [Anagrafiche] WHERE DelegatoPartitaIVA<>'' GROUP BY DelegatoPartitaIVA, DelegatoRagioneSociale", basModulo.Base, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-                DataAdapterRicerca.Fill(DataSetRicerca, RecordsetRicerca, "Anagrafiche")
+                RiempiDataSet(DataSetRicerca, RecordsetRicerca, "Anagrafiche")
                 GridControlRicerca.DataSource = DataSetRicerca
                 GridControlRicerca.DataMember = "Anagrafiche"
                 GridViewRicerca.Columns("DelegatoPartitaIVA").Caption = "P.IVA Delegato"
@@ -309,8 +309,8 @@ Errore:
                             ' accepted. For example, "85171300 ..." returns "85171300", while
                             ' "8517" leaves the form open and RisultatoRicerca holding the full
                             ' value set above.
-                            If Len(Trim(Left(dr(0), 8))) = 8 Then
-                                basModulo.RisultatoRicerca = Trim(Left(dr(0), 8))
+                            If Len(Trim(Strings.Left(dr(0), 8))) = 8 Then
+                                basModulo.RisultatoRicerca = Trim(Strings.Left(dr(0), 8))
                             Else
                                 Exit Sub
                             End If

@@ -158,7 +158,7 @@ Public Class frmTabelle
                 ' 0, 1 open a forward-only, read-only cursor, which is enough for the adapter's
                 ' single pass.
                 rsADO.Open("SELECT CODICESTATO, CODICEIVA, DENOMINAZIONE FROM [ANA_CLI_FOR] ORDER BY DENOMINAZIONE", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "ANA_CLI_FOR")
+                RiempiDataSet(dataSet, rsADO, "ANA_CLI_FOR")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "ANA_CLI_FOR"
                 ' Columns(name) looks columns up by field name, so these names must match the
@@ -169,7 +169,7 @@ Public Class frmTabelle
                 GridViewTabelle.BestFitColumns()
             Case "NOMENCLATURA_COMBINATA"
                 rsADO.Open("SELECT * FROM NOMENCLATURA_COMBINATA ORDER BY ID", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "NOMENCLATURA_COMBINATA")
+                RiempiDataSet(dataSet, rsADO, "NOMENCLATURA_COMBINATA")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "NOMENCLATURA_COMBINATA"
                 GridViewTabelle.Columns("fulltext").Visible = False
@@ -177,7 +177,7 @@ Public Class frmTabelle
                 GridViewTabelle.BestFitColumns()
             Case "NATURA_TRANS_B"
                 rsADO.Open("SELECT * FROM [NATURA_TRANS_B] ORDER BY CODICE_A, CODICE_B", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "NATURA_TRANS_B")
+                RiempiDataSet(dataSet, rsADO, "NATURA_TRANS_B")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "NATURA_TRANS_B"
                 GridViewTabelle.Columns("CODICE_A").Caption = "Codice A"
@@ -187,42 +187,42 @@ Public Class frmTabelle
             Case "PAESI_INTERNAZIONALI"
                 Me.Text = "Tabella Stati"
                 rsADO.Open("SELECT * FROM [PAESI_INTERNAZIONALI] ORDER BY CODICE", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "PAESI_INTERNAZIONALI")
+                RiempiDataSet(dataSet, rsADO, "PAESI_INTERNAZIONALI")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "PAESI_INTERNAZIONALI"
                 GridViewTabelle.BestFitColumns()
             Case "STATO"
                 Me.Text = "Tabella Stati UE"
                 rsADO.Open("SELECT * FROM [STATO] ORDER BY CODICE", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "STATO")
+                RiempiDataSet(dataSet, rsADO, "STATO")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "STATO"
                 GridViewTabelle.BestFitColumns()
             Case "PROVINCE"
                 Me.Text = "Tabella Province Italiane"
                 rsADO.Open("SELECT * FROM [PROVINCE] ORDER BY CODICE", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "PROVINCE")
+                RiempiDataSet(dataSet, rsADO, "PROVINCE")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "PROVINCE"
                 GridViewTabelle.BestFitColumns()
             Case "SEZIONI_DOGANALI"
                 Me.Text = "Sezioni doganali"
                 rsADO.Open("SELECT * FROM [SEZIONI_DOGANALI] ORDER BY CODICE", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "SEZIONI_DOGANALI")
+                RiempiDataSet(dataSet, rsADO, "SEZIONI_DOGANALI")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "SEZIONI_DOGANALI"
                 GridViewTabelle.BestFitColumns()
             Case "MODO_TRASP"
                 Me.Text = "Tabella Modo di trasporto"
                 rsADO.Open("SELECT * FROM [MODO_TRASP] ORDER BY CODICE", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "MODO_TRASP")
+                RiempiDataSet(dataSet, rsADO, "MODO_TRASP")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "MODO_TRASP"
                 GridViewTabelle.BestFitColumns()
             Case "COND_CONS"
                 Me.Text = "Tabella Condizioni di consegna"
                 rsADO.Open("SELECT * FROM [COND_CONS] ORDER BY CODICE", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "COND_CONS")
+                RiempiDataSet(dataSet, rsADO, "COND_CONS")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "COND_CONS"
                 GridViewTabelle.BestFitColumns()
@@ -231,7 +231,7 @@ Public Class frmTabelle
                 ' Only two columns are selected, so the double-click's row(0) and row(1) line up
                 ' with code and description.
                 rsADO.Open("SELECT CODICE, DESCRIZIONE  FROM [NATURA_TRANS_A] ORDER BY CODICE", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "NATURA_TRANS_A")
+                RiempiDataSet(dataSet, rsADO, "NATURA_TRANS_A")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "NATURA_TRANS_A"
                 GridViewTabelle.Columns("CODICE").Caption = "Codice"
@@ -240,7 +240,7 @@ Public Class frmTabelle
             Case "CODICE_SERVIZIO"
                 Me.Text = "Tabella Codici servizio"
                 rsADO.Open("SELECT * FROM [CODICE_SERVIZIO] ORDER BY CODICE", Base, 0, 1)
-                da.Fill(dataSet, rsADO, "CODICE_SERVIZIO")
+                RiempiDataSet(dataSet, rsADO, "CODICE_SERVIZIO")
                 GridControlTabelle.DataSource = dataSet
                 GridControlTabelle.DataMember = "CODICE_SERVIZIO"
                 GridViewTabelle.BestFitColumns()

@@ -39,3 +39,13 @@ Namespace ADODB
     End Enum
 
 End Namespace
+
+Namespace ADODB
+
+    ''' <summary>The enum members frmInvioTelematico names without their enum, as ADO's type library offers them.</summary>
+    Public Module Costanti
+        Public Const adOpenDynamic As CursorTypeEnum = CursorTypeEnum.adOpenDynamic
+        Public Const adLockOptimistic As LockTypeEnum = LockTypeEnum.adLockOptimistic
+    End Module
+
+End Namespace

@@ -209,4 +209,9 @@ Namespace ADODB
         End Sub
     End Class
 
+    ''' <summary>The coclass name of the recordset, as the interop assembly has it.</summary>
+    Public Class RecordsetClass
+        Inherits Recordset
+    End Class
+
 End Namespace

@@ -135,20 +135,21 @@ Namespace DevExpress.Utils
             If Not mForeColor.IsEmpty Then c.ForeColor = mForeColor
         End Sub
 
+        ''' <summary>Content alignment matching TextOptions.HAlignment (grid cells).</summary>
+        Public Function ContentAlignment() As System.Drawing.ContentAlignment
+            Select Case TextOptions.HAlignment
+                Case HorzAlignment.Center : Return System.Drawing.ContentAlignment.MiddleCenter
+                Case HorzAlignment.Far : Return System.Drawing.ContentAlignment.MiddleRight
+                Case Else : Return System.Drawing.ContentAlignment.MiddleLeft
+            End Select
+        End Function
+
         ''' <summary>WinForms alignment matching TextOptions.HAlignment.</summary>
         Public Function HorizontalAlignment() As System.Windows.Forms.HorizontalAlignment
             Select Case TextOptions.HAlignment
                 Case HorzAlignment.Center : Return System.Windows.Forms.HorizontalAlignment.Center
                 Case HorzAlignment.Far : Return System.Windows.Forms.HorizontalAlignment.Right
                 Case Else : Return System.Windows.Forms.HorizontalAlignment.Left
-            End Select
-        End Function
-
-        Public Function ContentAlignment() As System.Drawing.ContentAlignment
-            Select Case TextOptions.HAlignment
-                Case HorzAlignment.Center : Return System.Drawing.ContentAlignment.MiddleCenter
-                Case HorzAlignment.Far : Return System.Drawing.ContentAlignment.MiddleRight
-                Case Else : Return System.Drawing.ContentAlignment.MiddleLeft
             End Select
         End Function
     End Class
@@ -166,12 +167,6 @@ Namespace DevExpress.Utils.Svg
         Public Sub New(data As Byte())
             mData = If(data, New Byte() {})
         End Sub
-
-        Public ReadOnly Property Data As Byte()
-            Get
-                Return mData
-            End Get
-        End Property
 
         ''' <summary>Size declared in the SVG root (width/height or viewBox), 16x16 when absent.</summary>
         Public Function DeclaredSize() As Size
@@ -211,13 +206,6 @@ Namespace DevExpress.Utils.Svg
             End Using
             Return bmp
         End Function
-
-        Public Shared Function FromStream(s As IO.Stream) As SvgImage
-            Using ms As New IO.MemoryStream()
-                s.CopyTo(ms)
-                Return New SvgImage(ms.ToArray())
-            End Using
-        End Function
     End Class
 
     ''' <summary>Lets resources hold an SvgImage as the bytes of its SVG document.</summary>
@@ -228,20 +216,10 @@ Namespace DevExpress.Utils.Svg
             Return sourceType Is GetType(Byte()) OrElse MyBase.CanConvertFrom(context, sourceType)
         End Function
 
-        Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
-            Return destinationType Is GetType(Byte()) OrElse MyBase.CanConvertTo(context, destinationType)
-        End Function
-
         Public Overrides Function ConvertFrom(context As ITypeDescriptorContext, culture As CultureInfo, value As Object) As Object
             Dim b = TryCast(value, Byte())
             If b IsNot Nothing Then Return New SvgImage(b)
             Return MyBase.ConvertFrom(context, culture, value)
-        End Function
-
-        Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As CultureInfo, value As Object, destinationType As Type) As Object
-            Dim img = TryCast(value, SvgImage)
-            If img IsNot Nothing AndAlso destinationType Is GetType(Byte()) Then Return img.Data
-            Return MyBase.ConvertTo(context, culture, value, destinationType)
         End Function
     End Class
 
@@ -260,7 +238,7 @@ End Namespace
 Namespace DevExpress.XtraEditors.Repository
 
     ''' <summary>Settings of an in-place editor, shared by the editors and by grid/ribbon cells.</summary>
-    Public Class RepositoryItem
+    Partial Public Class RepositoryItem
         Inherits System.ComponentModel.Component
 
         Public Event PropertiesChanged As EventHandler
@@ -300,7 +278,14 @@ Namespace DevExpress.XtraEditors.Repository
                 mMaximum = value : OnPropertiesChanged()
             End Set
         End Property
-        Public Property ShowTitle As Boolean
     End Class
+
+End Namespace
+
+Namespace DevExpress.Utils.Menu
+
+    ''' <summary>Supplier of the context menus of editors (the ribbon of the form).</summary>
+    Public Interface IDXMenuManager
+    End Interface
 
 End Namespace

@@ -58,6 +58,7 @@ Public Module Programma
             Return
         End If
         Dim Dati() As Byte = Text.Encoding.UTF8.GetBytes("<?xml version=""1.0"" encoding=""utf-8""?>" & Risposta)
+        Contesto.Response.KeepAlive = False
         Contesto.Response.ContentType = "text/xml; charset=utf-8"
         Contesto.Response.ContentLength64 = Dati.Length
         Contesto.Response.OutputStream.Write(Dati, 0, Dati.Length)

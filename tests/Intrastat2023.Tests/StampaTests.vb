@@ -1,0 +1,90 @@
+Imports System.IO
+Imports System.Runtime.CompilerServices
+Imports ADODB
+Imports DllModelli2023Dev
+
+''' <summary>
+''' Printing a saved declaration through the PDF library as frmModello's "Stampa modello" does:
+''' IniziaStampa with the templates shipped with the program, then StampaDefinitivamente.
+''' </summary>
+Public Class StampaTests
+
+    Private Function ModelliDelProgramma(<CallerFilePath> Optional questoFile As String = "") As String
+        Return Path.Combine(Path.GetDirectoryName(questoFile), "..", "..", "003_Intrastat2023", "src", "Modelli")
+    End Function
+
+    Private Function CartellaNuova() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+    End Function
+
+    ''' <summary>Adds one row to the table, setting the named fields.</summary>
+    Private Function Aggiungi(tabella As String, ParamArray campi() As Object) As Object
+        Dim rs As New Recordset
+        rs.Open("SELECT * FROM " & tabella & " WHERE ID=0", basModulo.Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
+        rs.AddNew()
+        For i = 0 To campi.Length - 1 Step 2
+            rs.Fields(CStr(campi(i))).Value = campi(i + 1)
+        Next
+        rs.Update()
+        Aggiungi = rs.Fields("ID").Value
+        rs.Close()
+    End Function
+
+    ''' <summary>Runs the print; the print-date dialog is accepted as proposed (today).</summary>
+    Private Function Stampa(modelli As String, id As Object, cartella As String) As Boolean
+        Dim esito As Boolean
+        Finestre.Esegui(Sub()
+                            Finestre.QuandoAperta(Of Form)(Sub(f) f.AcceptButton.PerformClick())
+                            Dim objModelli As New clsCreaModelliDev
+                            esito = objModelli.IniziaStampa(modelli, CStr(id), basModulo.StringaConnessioneDB, False, cartella)
+                            If esito Then objModelli.StampaDefinitivamente(False)
+                        End Sub)
+        Return esito
+    End Function
+
+    Private Function TestoPdf(file As String) As String
+        Dim p = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        TestoPdf = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+    End Function
+
+    <Fact>
+    Public Sub Intra1StampataConFrontespizioERigheBis()
+        TestDb.Nuovo()
+        Dim id = Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Alfa Spa", "Nome", "", "PartitaIVA", "01234567890",
+                          "Persona", False, "DelegatoPartitaIVA", "", "DelegatoRagioneSociale", "", "TIPO", "C", "ANNO", "23", "PERIODICITA", "M",
+                          "PERIODO", "03", "CONTENUTOELENCHI", "0", "CASIPARTICOLARI", "0", "NRIGHE1", 2, "NRIGHE2", 0, "NRIGHE3", 0, "NRIGHE4", 0,
+                          "NRIGHE5", 0, "AMMONTARERIGHE1", 750, "AMMONTARERIGHE2", 0, "AMMONTARERIGHE3", 0, "AMMONTARERIGHE4", 0, "NRIFERIMENTO", 0)
+        For Each riga In {New Object() {1, "DE", "123456789", 500}, New Object() {2, "FR", "98765432101", 250}}
+            Aggiungi("M_INTRA_1_BIS", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", riga(0), "C02STATO", riga(1),
+                     "C03CODICEIVA", riga(2), "C04AMMONTAREEURO", riga(3), "C05NATURATRANSA", "1", "C06NATURATRANSB", "1", "C07NOMENCLATURA", "84713000",
+                     "C08MASSANETTA", 12, "C09UNITASUPPLEMENTARI", 0, "C10VALSTATEURO", riga(3), "C11CONCONS", "", "C12MODOTRASP", 3,
+                     "C13PAESEDEST", riga(1), "C14PROVORIG", "MI", "C15PAESEORIG", "IT")
+        Next
+        Dim cartella = CartellaNuova()
+
+        Assert.True(Stampa(ModelliDelProgramma(), id, cartella))
+        Assert.Equal("Creazione file PDF terminata.", Finestre.Messaggi.Single())
+        Dim testo = TestoPdf(Path.Combine(cartella, "mod_intra.pdf"))
+        For Each atteso In {"Alfa Spa", "01234567890", "750", Today.ToString("dd/MM/yyyy"), "123456789", "98765432101", "84713000"}
+            Assert.Contains(atteso, testo)
+        Next
+
+        Assert.True(Stampa(ModelliDelProgramma(), id, cartella))
+        Assert.True(File.Exists(Path.Combine(cartella, "mod_intra_Copia2.pdf")))
+    End Sub
+
+    <Fact>
+    Public Sub ModelloMancanteNonStampa()
+        TestDb.Nuovo()
+        Dim modelli = CartellaNuova()
+        For Each f In Directory.GetFiles(ModelliDelProgramma())
+            If Path.GetFileName(f) <> "Allegato 13 Mod. INTRA-1 Sexies.pdf" Then File.Copy(f, Path.Combine(modelli, Path.GetFileName(f)))
+        Next
+        Dim cartella = CartellaNuova()
+
+        Assert.False(Stampa(modelli, 1, cartella))
+        Assert.Empty(Directory.GetFiles(cartella))
+    End Sub
+
+End Class
