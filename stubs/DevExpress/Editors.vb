@@ -664,17 +664,61 @@ Namespace DevExpress.XtraEditors
             MyBase.ApplyProperties()
             If mButtons.Count = Properties.Buttons.Count Then Return
             For Each b In mButtons
-                Controls.Remove(b) : b.Dispose()
+                If b.Parent IsNot Nothing Then b.Parent.Controls.Remove(b)
+                b.Dispose()
             Next
             mButtons.Clear()
             For Each eb In Properties.Buttons
-                Dim btn As New Button With {.Text = If(eb.Kind = ButtonPredefines.Combo, "v", "..."),
-                                            .Width = 20, .Dock = DockStyle.Right, .Padding = Padding.Empty, .TextAlign = ContentAlignment.MiddleCenter, .Cursor = Cursors.Default, .TabStop = False,
-                                            .FlatStyle = FlatStyle.Standard, .Tag = eb}
+                Dim btn As New Button With {.Width = 20, .Cursor = Cursors.Default, .TabStop = False, .Tag = eb}
+                Dim glyph = If(eb.Kind = ButtonPredefines.Combo, "v", "...")
+                AddHandler btn.Paint, Sub(s, e) TextRenderer.DrawText(e.Graphics, glyph, btn.Font, btn.ClientRectangle, btn.ForeColor,
+                                                                         TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPadding)
                 AddHandler btn.Click, Sub(s, e) PerformButtonClick(CType(CType(s, Button).Tag, EditorButton))
                 mButtons.Add(btn)
-                Controls.Add(btn)
             Next
+            PlaceButtons()
+        End Sub
+
+        ''' <summary>The buttons sit over the right end of the text box, in the same container.</summary>
+        Private Sub PlaceButtons()
+            Dim x = Right - 1
+            For Each b In mButtons
+                If b.Parent IsNot Parent Then
+                    If b.Parent IsNot Nothing Then b.Parent.Controls.Remove(b)
+                    If Parent IsNot Nothing Then Parent.Controls.Add(b)
+                End If
+                x -= b.Width
+                b.Bounds = New Rectangle(x, Top + 1, b.Width, Math.Max(4, Height - 2))
+                b.Anchor = Anchor And Not AnchorStyles.Left Or If((Anchor And AnchorStyles.Right) <> 0, AnchorStyles.Right, AnchorStyles.Left)
+                b.Visible = Visible
+                b.Enabled = Enabled AndAlso Not [ReadOnly]
+                b.BringToFront()
+            Next
+        End Sub
+
+        Protected Overrides Sub OnParentChanged(e As EventArgs)
+            MyBase.OnParentChanged(e)
+            PlaceButtons()
+        End Sub
+
+        Protected Overrides Sub OnLocationChanged(e As EventArgs)
+            MyBase.OnLocationChanged(e)
+            PlaceButtons()
+        End Sub
+
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            PlaceButtons()
+        End Sub
+
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            PlaceButtons()
+        End Sub
+
+        Protected Overrides Sub OnEnabledChanged(e As EventArgs)
+            MyBase.OnEnabledChanged(e)
+            PlaceButtons()
         End Sub
 
         Private Sub PerformButtonClick(button As EditorButton)

@@ -1,5 +1,7 @@
 ' Ter and Quinquies rows entered through their row editors, as frmModello opens them.
+Imports System.Globalization
 Imports System.Reflection
+Imports System.Threading
 Imports Intrastat2023
 Imports Intrastat2023.My
 
@@ -10,6 +12,8 @@ Public Class RigheTerQuinquiesTests
     ''' state and customs section the rows use (reference tables start empty).
     ''' </summary>
     Private Shared Function NuovoModello() As frmModello
+        ' Italian dates as frmStart sets them (Control.Invoke brings the caller's culture along).
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
         TestDb.Nuovo()
         Codice("STATO", "DE")
         Codice("SEZIONI_DOGANALI", "071100")
@@ -78,7 +82,6 @@ Public Class RigheTerQuinquiesTests
                                                                      f.cmbDato12.Text = "I - Istantanea"
                                                                      f.cmbDato13.Text = "B - Bonifico"
                                                                  End Sub)
-                    Assert.Equal("dbg", String.Join(" # ", Finestre.Messaggi) & " ter=" & Modello.dsTer.Tables("M_INTRA_1_TER").Rows.Count & " q=" & Modello.dsQuiquies.Tables("M_INTRA_1_QUINQUIES").Rows.Count & " D1=" & CStr(basModulo.Dato(1)))
                     Esegui(Modello, "Salva")
 
                     Dim Rs As New ADODB.Recordset
