@@ -199,6 +199,9 @@ Errore:
             p.StartInfo.Arguments = ""
             p.StartInfo.UseShellExecute = True
             p.Start()
+        Catch ex As Exception When Environment.OSVersion.Platform = PlatformID.Unix
+            ' Mono's shell start does not hand links to the desktop: xdg-open opens them on Linux.
+            Process.Start(New ProcessStartInfo("xdg-open", """" & Trim(ILink) & """") With {.UseShellExecute = False})
         Catch ex As Exception
             ' If the shell cannot open the target, the Open With dialog is offered. A failure here
             ' is not caught and reaches the caller.

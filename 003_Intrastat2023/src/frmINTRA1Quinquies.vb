@@ -14,7 +14,7 @@ Public Class frmINTRA1Quinquies
             txtDato7.Text = Dato(7)
             If Not CliFor And Not Ft Then
                 ' The customs section may come back as a number (71100): padded to 6 digits as print and export do.
-                If Dato(2) <> "" Then txtDato2.Text = Strings.Right("000000" & Dato(2), 6)
+                If CStr(Dato(2)) <> "" Then txtDato2.Text = Strings.Right("000000" & Dato(2), 6)
                 txtDato3.Text = Dato(3)
                 txtDato4.Text = Dato(4)
                 txtDato5.Text = Dato(5)

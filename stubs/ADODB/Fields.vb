@@ -29,7 +29,10 @@ Namespace ADODB
         End Property
     End Class
 
+    ''' <summary>Converts to its value, so a Field read through rs!Column can be assigned to a String or a
+    ''' number; a NULL value converts as "" where a text is wanted.</summary>
     Public Class Field
+        Implements IConvertible
         Private ReadOnly Rs As Recordset
         Private ReadOnly Indice As Integer
 
@@ -68,6 +71,65 @@ Namespace ADODB
                 Rs.Scrivi(Indice, v)
             End Set
         End Property
+
+        Private Function Valore() As IConvertible
+            Return If(TypeOf Value Is DBNull, "", DirectCast(Value, IConvertible))
+        End Function
+
+        Public Function GetTypeCode() As TypeCode Implements IConvertible.GetTypeCode
+            Return Valore().GetTypeCode()
+        End Function
+        Public Function ToBoolean(p As IFormatProvider) As Boolean Implements IConvertible.ToBoolean
+            Return Valore().ToBoolean(p)
+        End Function
+        Public Function ToChar(p As IFormatProvider) As Char Implements IConvertible.ToChar
+            Return Valore().ToChar(p)
+        End Function
+        Public Function ToSByte(p As IFormatProvider) As SByte Implements IConvertible.ToSByte
+            Return Valore().ToSByte(p)
+        End Function
+        Public Function ToByte(p As IFormatProvider) As Byte Implements IConvertible.ToByte
+            Return Valore().ToByte(p)
+        End Function
+        Public Function ToInt16(p As IFormatProvider) As Short Implements IConvertible.ToInt16
+            Return Valore().ToInt16(p)
+        End Function
+        Public Function ToUInt16(p As IFormatProvider) As UShort Implements IConvertible.ToUInt16
+            Return Valore().ToUInt16(p)
+        End Function
+        Public Function ToInt32(p As IFormatProvider) As Integer Implements IConvertible.ToInt32
+            Return Valore().ToInt32(p)
+        End Function
+        Public Function ToUInt32(p As IFormatProvider) As UInteger Implements IConvertible.ToUInt32
+            Return Valore().ToUInt32(p)
+        End Function
+        Public Function ToInt64(p As IFormatProvider) As Long Implements IConvertible.ToInt64
+            Return Valore().ToInt64(p)
+        End Function
+        Public Function ToUInt64(p As IFormatProvider) As ULong Implements IConvertible.ToUInt64
+            Return Valore().ToUInt64(p)
+        End Function
+        Public Function ToSingle(p As IFormatProvider) As Single Implements IConvertible.ToSingle
+            Return Valore().ToSingle(p)
+        End Function
+        Public Function ToDouble(p As IFormatProvider) As Double Implements IConvertible.ToDouble
+            Return Valore().ToDouble(p)
+        End Function
+        Public Function ToDecimal(p As IFormatProvider) As Decimal Implements IConvertible.ToDecimal
+            Return Valore().ToDecimal(p)
+        End Function
+        Public Function ToDateTime(p As IFormatProvider) As Date Implements IConvertible.ToDateTime
+            Return Valore().ToDateTime(p)
+        End Function
+        Public Overloads Function ToString(p As IFormatProvider) As String Implements IConvertible.ToString
+            Return Valore().ToString(p)
+        End Function
+        Public Overrides Function ToString() As String
+            Return Valore().ToString(Nothing)
+        End Function
+        Public Function ToType(t As Type, p As IFormatProvider) As Object Implements IConvertible.ToType
+            Return Valore().ToType(t, p)
+        End Function
     End Class
 
 End Namespace

@@ -25,12 +25,14 @@ Namespace ADODB
             Fields = New Fields(Me)
         End Sub
 
-        ''' <summary>rs!Column reads and writes the field's value.</summary>
+        ''' <summary>rs!Column and rs("Column") give the Field, as ADO does (.Value reads it, and it converts
+        ''' to its value); assigning to them writes the field's value.</summary>
         Default Public Property Item(Index As Object) As Object
             Get
-                Return Fields(Index).Value
+                Return Fields(Index)
             End Get
             Set(value As Object)
+                If TypeOf value Is Field Then value = DirectCast(value, Field).Value
                 Fields(Index).Value = value
             End Set
         End Property

@@ -60,7 +60,8 @@ Namespace DevExpress.XtraGrid
             Controls.Add(mFindBox)
             Controls.Add(mGroupPanel)
             Controls.Add(mNavigator)
-            AddHandler mGrid.DoubleClick, Sub(s, e) OnDoubleClick(e)
+            ' Raised once the DataGridView is done with its own double-click, as a handler may close the form.
+            AddHandler mGrid.DoubleClick, Sub(s, e) BeginInvoke(New MethodInvoker(Sub() OnDoubleClick(e)))
             AddHandler mGrid.CellMouseDown, AddressOf Griglia_CellMouseDown
             AddHandler mGrid.CellClick, AddressOf Griglia_CellClick
             AddHandler mGrid.DataError, Sub(s, e) e.ThrowException = False

@@ -14,6 +14,7 @@ Friend Module Finestre
     Private ReadOnly Risposte As New Queue(Of DialogResult)
     Private ReadOnly Azioni As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Private Ancora As Form
+    Private Cultura As CultureInfo
     Private WithEvents Orologio As System.Windows.Forms.Timer
 
     Public Sub Esegui(ByVal azione As Action)
@@ -22,14 +23,14 @@ Friend Module Finestre
             Dim filo As New Thread(
                 Sub()
                     ' The same Italian formats frmStart_Load sets on the program's thread.
-                    Dim cultura As New CultureInfo("it-IT")
-                    cultura.NumberFormat.CurrencyDecimalSeparator = ","
-                    cultura.NumberFormat.CurrencyGroupSeparator = "."
-                    cultura.NumberFormat.NumberDecimalSeparator = ","
-                    cultura.NumberFormat.NumberGroupSeparator = "."
-                    cultura.DateTimeFormat.DateSeparator = "/"
-                    cultura.DateTimeFormat.TimeSeparator = ":"
-                    Thread.CurrentThread.CurrentCulture = cultura
+                    Cultura = New CultureInfo("it-IT")
+                    Cultura.NumberFormat.CurrencyDecimalSeparator = ","
+                    Cultura.NumberFormat.CurrencyGroupSeparator = "."
+                    Cultura.NumberFormat.NumberDecimalSeparator = ","
+                    Cultura.NumberFormat.NumberGroupSeparator = "."
+                    Cultura.DateTimeFormat.DateSeparator = "/"
+                    Cultura.DateTimeFormat.TimeSeparator = ":"
+                    Thread.CurrentThread.CurrentCulture = Cultura
                     Ancora = New Form With {.ShowInTaskbar = False}
                     Dim maniglia = Ancora.Handle
                     Orologio = New System.Windows.Forms.Timer With {.Interval = 50}
@@ -44,6 +45,8 @@ Friend Module Finestre
         End If
         Dim errore As Exception = Nothing
         Ancora.Invoke(Sub()
+                          ' Invoke brings the caller's culture along: the program's own comes back here.
+                          Thread.CurrentThread.CurrentCulture = Cultura
                           Messaggi.Clear()
                           Risposte.Clear()
                           Azioni.Clear()
@@ -78,7 +81,8 @@ Friend Module Finestre
             If i >= 0 AndAlso f.Visible Then
                 Dim azione = Azioni(i).Value
                 Azioni.RemoveAt(i)
-                azione(f)
+                ' Run after this tick, so that a message box the action opens is answered by the next one.
+                Ancora.BeginInvoke(Sub() azione(f))
                 Exit Sub
             End If
         Next

@@ -1,5 +1,4 @@
 ' Ter and Quinquies rows entered through their row editors, as frmModello opens them.
-Imports System.Globalization
 Imports System.Reflection
 Imports System.Threading
 Imports Intrastat2023
@@ -12,8 +11,6 @@ Public Class RigheTerQuinquiesTests
     ''' state and customs section the rows use (reference tables start empty).
     ''' </summary>
     Private Shared Function NuovoModello() As frmModello
-        ' Italian dates as frmStart sets them (Control.Invoke brings the caller's culture along).
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
         TestDb.Nuovo()
         Codice("STATO", "DE")
         Codice("SEZIONI_DOGANALI", "071100")
@@ -87,12 +84,12 @@ Public Class RigheTerQuinquiesTests
                     Dim Rs As New ADODB.Recordset
                     Rs.Open("SELECT * FROM M_INTRA_1_TER", basModulo.Base)
                     Assert.Equal(New Object() {0, 2, 22, "DE", "123456789", "-", 150.0},
-                                 New Object() {CInt(Rs!C02MESE), CInt(Rs!C03TRIMESTRE), CInt(Rs!C04ANNO), Rs!C05STATO, Rs!C06CODICEIVA, Rs!C07SEGNO, CDbl(Rs!C08AMMONTAREEURO)})
+                                 New Object() {CInt(Rs!C02MESE), CInt(Rs!C03TRIMESTRE), CInt(Rs!C04ANNO), CStr(Rs!C05STATO), CStr(Rs!C06CODICEIVA), CStr(Rs!C07SEGNO), CDbl(Rs!C08AMMONTAREEURO)})
                     Rs.Close()
                     Rs.Open("SELECT * FROM M_INTRA_1_QUINQUIES", basModulo.Base)
                     Assert.Equal(New Object() {"071100", 22, 123456L, 3L, "DE", 200.0, "F12", "15/03/22", "620100", "I - Istantanea", "B - Bonifico"},
-                                 New Object() {Format(CLng(Rs!C02SEZDOGANALE), "000000"), CInt(Rs!C03ANNO), CLng(Rs!C04PROTOCOLLO), CLng(Rs!C05PROGSEZ3), Rs!C06STATO, CDbl(Rs!C08AMMONTAREEURO),
-                                               Rs!C09NUMEROFT, Rs!C10DATAFT, Rs!C11CODICESERVIZIO, Rs!C12MODEROGAZIONE, Rs!C13MODINCASSO})
+                                 New Object() {Format(CLng(Rs!C02SEZDOGANALE), "000000"), CInt(Rs!C03ANNO), CLng(Rs!C04PROTOCOLLO), CLng(Rs!C05PROGSEZ3), CStr(Rs!C06STATO), CDbl(Rs!C08AMMONTAREEURO),
+                                               CStr(Rs!C09NUMEROFT), CStr(Rs!C10DATAFT), CStr(Rs!C11CODICESERVIZIO), CStr(Rs!C12MODEROGAZIONE), CStr(Rs!C13MODINCASSO)})
                     Rs.Close()
                     ' The "-" row is subtracted from the Ter total.
                     Rs.Open("SELECT * FROM M_INTRA_FRONTESPIZIO", basModulo.Base)
