@@ -798,7 +798,8 @@ Namespace DevExpress.XtraEditors
         End Property
 
         Private Sub ApplyProperties()
-            Dim style = If(mProperties.TextEditStyle = TextEditStyles.Standard, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList)
+            ' The value is kept apart from the list, as a cleared and refilled list keeps it; DisableTextEditor only refuses typing (OnKeyPress).
+            Dim style = ComboBoxStyle.DropDown
             If DropDownStyle <> style Then DropDownStyle = style
             If mProperties.MaxLength > 0 AndAlso style = ComboBoxStyle.DropDown Then MaxLength = mProperties.MaxLength
             mProperties.Appearance.ApplyTo(Me)
@@ -807,6 +808,11 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
             RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            If mProperties.TextEditStyle <> TextEditStyles.Standard Then e.Handled = True
+            MyBase.OnKeyPress(e)
         End Sub
 
         Protected Overrides Sub OnTextChanged(e As EventArgs)

@@ -25,9 +25,6 @@ Public Class VerificaVatTests
                     Modello.RichiamaModelloEsistente(1, "C")
                     Dim Errori As New List(Of Object())
                     Finestre.QuandoAperta(Of frmVerificaVAT)(Sub(f)
-                                                                 f.Activate()
-                                                                 Application.DoEvents()
-                                                                 Console.Error.WriteLine("DBG att " & CStr(GetType(frmVerificaVAT).GetField("FrmGiàAttiva", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)) & " " & Form.ActiveForm?.Name)
                                                                  For Each r As DataRow In f.DataSetControlloVAT.Tables("ControlloVAT").Rows
                                                                      Errori.Add(New Object() {r("ProgressivoErrato"), r("StatoErrato"), r("CodiceIVAErrato"), r("Motivazione")})
                                                                  Next
@@ -36,7 +33,6 @@ Public Class VerificaVatTests
                     Modello.tabModello.SelectedPageIndex = 1
                     GetType(frmModello).GetMethod("BarButtonItemControlloCodiciIVA_ItemClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Modello, New Object() {Nothing, Nothing})
 
-                    Console.Error.WriteLine("DBG " & Modello.lblControlloPIVA1.Text & "|" & Modello.GridViewBis.RowCount & "|" & String.Join("#", Finestre.Messaggi))
                     Assert.Equal(2, Errori.Count)
                     Assert.Equal(New Object() {"2", "DE", "12345", "Codice IVA formalmente errato."}, Errori(0))
                     Assert.Equal(New Object() {"3", "DE", "987654321", "Codice IVA errato."}, Errori(1))
