@@ -96,6 +96,11 @@ Public Class frmTabelle
         grpTabelle.Text = Me.Text
     End Sub
 
+    ' frmModello sets the title after RichiamaTabelle, so a reloaded window takes it here.
+    Private Sub frmTabelle_TextChanged(sender As Object, e As EventArgs) Handles Me.TextChanged
+        grpTabelle.Text = Me.Text
+    End Sub
+
     Private Sub BarButtonItemSalva_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItemSalva.ItemClick
         Salva()
     End Sub

@@ -121,6 +121,12 @@ Namespace DevExpress.XtraGrid
             End Get
         End Property
 
+        ''' <summary>A DataSet still initializing at EndInit adds its tables only at its own EndInit: bind then.</summary>
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            If mList Is Nothing Then Bind()
+        End Sub
+
         Protected Overrides Sub OnContextMenuStripChanged(e As EventArgs)
             mGrid.ContextMenuStrip = ContextMenuStrip
             MyBase.OnContextMenuStripChanged(e)
@@ -300,6 +306,8 @@ Namespace DevExpress.XtraGrid
                     righe.Add(r.Index)
                 Next
                 If righe.Count = 0 AndAlso mGrid.CurrentCell IsNot Nothing Then righe.Add(mGrid.CurrentCell.RowIndex)
+                ' With rows and none made current the view keeps its first row focused.
+                If righe.Count = 0 AndAlso mGrid.Rows.Count > 0 Then righe.Add(0)
                 righe.Sort()
             End If
             Return righe.ToArray()

@@ -18,6 +18,7 @@ Public Class ModelloTests
             TestDb.Nuovo()
             Sql("INSERT INTO Anagrafiche (CodiceAna, RagioneSociale, Nome, PartitaIVASigla, PartitaIVA, Persona, DelegatoPartitaIVA, CodiceUA, SezioneDoganale, ProgressivoSede) VALUES ('1', 'Alfa Srl', '', 'IT', '01234567890', 0, '', 'ZENT', '071100', '001')")
             Sql("INSERT INTO STATO (CODICE, DESCRIZIONE) VALUES ('DE', 'Germania')")
+            Sql("INSERT INTO PAESI_INTERNAZIONALI (CODICE, DESCRIZIONE) VALUES ('DE', 'Germania')")
             Sql("INSERT INTO NATURA_TRANS_A (CODICE, DESCRIZIONE) VALUES ('1', 'Vendita')")
             Sql("INSERT INTO NOMENCLATURA_COMBINATA (CODICE, DESCRIZIONE, FULLTEXT) VALUES ('84713000', 'Computer', '84713000 Computer')")
         End If
@@ -27,6 +28,11 @@ Public Class ModelloTests
         Modello.RichiamaModelloEsistente(ID, Tipo)
         Return Modello
     End Function
+
+    ''' <summary>No run-time error reported through GestioneERRORE.</summary>
+    Private Shared Sub SenzaErrori()
+        Assert.DoesNotContain(Finestre.Messaggi, Function(m) m.Contains("GestioneErrore"))
+    End Sub
 
     Private Shared Sub Sql(Testo As String)
         basModulo.Base.Execute(Testo)
@@ -78,6 +84,7 @@ Public Class ModelloTests
                     Assert.True(Modello.optPeriodo1.Checked)
                     Assert.Equal(New String() {"08", "3", "Mensile minore 20 milioni di euro"},
                                  New String() {Modello.udMese.Text, Modello.udTrimestre.Text, Modello.cmbTipoCompilazione.Text})
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try
@@ -91,7 +98,6 @@ Public Class ModelloTests
                 Dim Modello = ApriModello("C")
                 Try
                     RigaBis(Modello, "1000")
-                    Assert.Equal("DEBUG", String.Join(",", Modello.GridViewBis.GetSelectedRows()))
                     Assert.Equal(New String() {"1", "1.000", "Mod. INTRA-1 Bis (1)", "Mensile minore 20 milioni di euro"},
                                  New String() {Modello.lblRighe1.Text, Modello.lblTot1.Text, Modello.TabNavigationPage1.Caption,
                                                CStr(Modello.dsBis.Tables("M_INTRA_1_BIS").Rows(0)!TipoCompilazione)})
@@ -108,6 +114,7 @@ Public Class ModelloTests
                     Esegui(Modello, "TastoDx_EliminaRigo")
                     Assert.Equal(New String() {"0", "0", "Mod. INTRA-1 Bis"},
                                  New String() {Modello.lblRighe1.Text, Modello.lblTot1.Text, Modello.TabNavigationPage1.Caption})
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try
@@ -156,6 +163,7 @@ Public Class ModelloTests
                     Assert.Equal(New String() {"F1", "10/03/23"}, Proposti)
                     Assert.Equal(New String() {"3", "550", "Mod. INTRA-1 Quater (3)"},
                                  New String() {Modello.lblRighe3.Text, Modello.lblTot3.Text, Modello.TabNavigationPage3.Caption})
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try
@@ -189,6 +197,7 @@ Public Class ModelloTests
                                  Leggi("SELECT TIPO, PERIODICITA, PERIODO, CONTENUTOELENCHI, CASIPARTICOLARI, NRIGHE1, AMMONTARERIGHE1, NRIGHE5, TipoCompilazione FROM M_INTRA_FRONTESPIZIO").
                                     Select(Function(v) If(TypeOf v Is Integer, CLng(v), v)).ToArray())
                     Assert.Equal(New Object() {"DE", "123456789"}, Leggi("SELECT C02STATO, C03CODICEIVA FROM M_INTRA_1_SEXSIES WHERE ID=" & ID))
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try
@@ -199,6 +208,7 @@ Public Class ModelloTests
                     Assert.Equal(New Object() {1, 1, "1", "Mod. INTRA-1 Bis (1)", "Mod. INTRA-1 Sexsies (1)"},
                                  New Object() {Modello.GridViewBis.RowCount, Modello.GridViewSexsies.RowCount, Modello.lblRighe5.Text,
                                                Modello.TabNavigationPage1.Caption, Modello.TabNavigationPage5.Caption})
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try
@@ -211,6 +221,7 @@ Public Class ModelloTests
             Sub()
                 Dim Modello = ApriModello("A")
                 Try
+                    Sql("INSERT INTO CODICE_SERVIZIO (CODICE, DESCRIZIONE) VALUES ('620100', 'Software')")
                     Modello.tabModello.SelectedPageIndex = 1
                     Compila(Of frmINTRA2Bis)(Sub(f)
                                                  f.txtDato2.Text = "DE"
@@ -227,12 +238,12 @@ Public Class ModelloTests
                                                     f.txtDato4.Text = "250"
                                                     f.txtDato6.Text = "F9"
                                                     f.dtpDato7.Text = "20/03/23"
+                                                    f.txtDato8.Text = "620100"
                                                     f.cmbDato9.Text = "R - A più riprese"
                                                     f.cmbDato10.Text = "X - Altro"
                                                     f.txtDato11.Text = "DE"
                                                 End Sub)
                     Esegui(Modello, "TastoDxInserisci_Rigo")
-                    Assert.Equal("DEBUG", String.Join("|", Finestre.Messaggi) & " rows " & Modello.GridViewQuater.RowCount & " dato1 " & basModulo.Dato(1))
                     Modello.BarButtonItemSalva.PerformClick()
                     Dim ID = Modello.lblID.Text
                     Assert.Equal(New Object() {"A", 1L, 800.0, 1L, 250.0},
@@ -240,6 +251,7 @@ Public Class ModelloTests
                                     Select(Function(v) If(TypeOf v Is Integer, CLng(v), v)).ToArray())
                     Assert.Equal(New Object() {"DE", 800.0, "84713000"}, Leggi("SELECT C02STATO, C04AMMONTAREEURO, C08NOMENCLATURA FROM M_INTRA_2_BIS WHERE ID=" & ID))
                     Assert.Equal(New Object() {"F9", "20/03/23", "R - A più riprese"}, Leggi("SELECT C06NUMEROFT, C07DATAFT, C09MODEROGAZIONE FROM M_INTRA_2_QUATER WHERE ID=" & ID))
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try
@@ -263,6 +275,7 @@ Public Class ModelloTests
                     Esegui(Modello, "TastoDxInserisci_Rigo")
                     Assert.Contains("Campo 'Nomenclatura combinata' inesistente in archivio.", Finestre.Messaggi)
                     Assert.Equal(0, Modello.GridViewBis.RowCount)
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try
@@ -288,6 +301,7 @@ Public Class ModelloTests
                     Modello.tabModello.SelectedPageIndex = 1
                     Esegui(Modello, "TastoDxInserisci_Rigo")
                     Assert.Equal("DE", Stato)
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try
@@ -304,6 +318,7 @@ Public Class ModelloTests
                     Modello.BarButtonItemDelQuadro.PerformClick()
                     Assert.Contains("Verranno cancellati tutti i righi del quadro BIS. Continuare?", Finestre.Messaggi)
                     Assert.Equal(New Object() {0, "0", "0"}, New Object() {Modello.GridViewBis.RowCount, Modello.lblRighe1.Text, Modello.lblTot1.Text})
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try
@@ -322,6 +337,7 @@ Public Class ModelloTests
                     Assert.Contains("Confermi eliminazione modello corrente?", Finestre.Messaggi)
                     Assert.Equal(New Object() {0, 0}, Leggi("SELECT (SELECT COUNT(*) FROM M_INTRA_FRONTESPIZIO), (SELECT COUNT(*) FROM M_INTRA_1_BIS)").Select(Function(v) CInt(v)).Cast(Of Object).ToArray())
                     Assert.True(MyProject.Forms.frmGestioneModello.Visible)
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                     MyProject.Forms.frmGestioneModello.Dispose()
@@ -340,6 +356,7 @@ Public Class ModelloTests
                     Assert.Contains("Salvo le modifiche?", Finestre.Messaggi)
                     Assert.Equal(New Object() {1, 1}, Leggi("SELECT (SELECT COUNT(*) FROM M_INTRA_FRONTESPIZIO), (SELECT COUNT(*) FROM M_INTRA_1_BIS)").Select(Function(v) CInt(v)).Cast(Of Object).ToArray())
                     Assert.True(MyProject.Forms.frmGestioneModello.Visible)
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                     MyProject.Forms.frmGestioneModello.Dispose()
@@ -378,6 +395,7 @@ Public Class ModelloTests
                     Dim Riepilogo = Application.OpenForms.OfType(Of frmRiepilogoTrimestri)().Single()
                     Assert.StartsWith("Anteprima di stampa - ", Anteprima(Sub() Riepilogo.cmdStampa.PerformClick()))
                     Riepilogo.Dispose()
+                    SenzaErrori()
                 Finally
                     Modello.Dispose()
                 End Try

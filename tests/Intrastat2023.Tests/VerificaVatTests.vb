@@ -23,17 +23,18 @@ Public Class VerificaVatTests
                 Try
                     Modello.CostruisciModello("C")
                     Modello.RichiamaModelloEsistente(1, "C")
-                    Dim Errori As New List(Of Object())
+                    Dim Errori As New List(Of Object()), RigheMostrate As Integer
                     Finestre.QuandoAperta(Of frmVerificaVAT)(Sub(f)
                                                                  For Each r As DataRow In f.DataSetControlloVAT.Tables("ControlloVAT").Rows
                                                                      Errori.Add(New Object() {r("ProgressivoErrato"), r("StatoErrato"), r("CodiceIVAErrato"), r("Motivazione")})
                                                                  Next
+                                                                 RigheMostrate = f.GridViewControlloVAT.RowCount
                                                                  f.Close()
                                                              End Sub)
                     Modello.tabModello.SelectedPageIndex = 1
                     GetType(frmModello).GetMethod("BarButtonItemControlloCodiciIVA_ItemClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Modello, New Object() {Nothing, Nothing})
 
-                    Assert.Equal(2, Errori.Count)
+                    Assert.Equal(2, RigheMostrate)
                     Assert.Equal(New Object() {"2", "DE", "12345", "Codice IVA formalmente errato."}, Errori(0))
                     Assert.Equal(New Object() {"3", "DE", "987654321", "Codice IVA errato."}, Errori(1))
                     Assert.Equal("Codici iva controllati: 3 Errati: 2 Corretti: 1", Modello.lblControlloPIVA1.Text)
