@@ -39,23 +39,23 @@ On Error GoTo L0
             ' option checked.
             If cmRec.EOF = False Then
                 'partita iva
-                If (IsDBNull(cmRec.Fields("PartitaIVA").Value)) = False Then
-                    txtPartitaIVA.Text = cmRec.Fields("PartitaIVA").Value
+                If (IsDBNull(cmRec("PartitaIVA").Value)) = False Then
+                    txtPartitaIVA.Text = cmRec("PartitaIVA").Value
                 End If
 
                 'persona
-                If (IsDBNull(cmRec.Fields("Persona").Value)) = False Then
+                If (IsDBNull(cmRec("Persona").Value)) = False Then
                     ' For a natural person the RagioneSociale column holds the surname. The save
                     ' in cmdIntra_Click writes the surname into it the same way.
-                    If cmRec.Fields("Persona").Value Then
+                    If cmRec("Persona").Value Then
                         optPersona1.Checked = True
 
-                        If (IsDBNull(cmRec.Fields("RagioneSociale").Value)) = False Then
-                            txtCognome.Text = cmRec.Fields("RagioneSociale").Value
+                        If (IsDBNull(cmRec("RagioneSociale").Value)) = False Then
+                            txtCognome.Text = cmRec("RagioneSociale").Value
                         End If
 
-                        If (IsDBNull(cmRec.Fields("Nome").Value)) = False Then
-                            txtNome.Text = cmRec.Fields("Nome").Value
+                        If (IsDBNull(cmRec("Nome").Value)) = False Then
+                            txtNome.Text = cmRec("Nome").Value
                         End If
 
                         ' The update button is made visible when the stored name is blank. Nothing
@@ -67,8 +67,8 @@ On Error GoTo L0
                     Else
                         optPersona2.Checked = True
 
-                        If (IsDBNull(cmRec.Fields("RagioneSociale").Value)) = False Then
-                            txtRagioneSociale.Text = cmRec.Fields("RagioneSociale").Value
+                        If (IsDBNull(cmRec("RagioneSociale").Value)) = False Then
+                            txtRagioneSociale.Text = cmRec("RagioneSociale").Value
                         End If
 
                         If Trim(txtRagioneSociale.Text) = "" Then
@@ -80,28 +80,28 @@ On Error GoTo L0
                 End If
 
                 'Società delegata
-                If (IsDBNull(cmRec.Fields("DelegatoRagioneSociale").Value)) = False Then
-                    txtDelegatoRagioneSociale.Text = cmRec.Fields("DelegatoRagioneSociale").Value
+                If (IsDBNull(cmRec("DelegatoRagioneSociale").Value)) = False Then
+                    txtDelegatoRagioneSociale.Text = cmRec("DelegatoRagioneSociale").Value
                 End If
 
                 'partita iva delegato
-                If (IsDBNull(cmRec.Fields("DelegatoPartitaIVA").Value)) = False Then
-                    txtDelegatoPartitaIVA.Text = cmRec.Fields("DelegatoPartitaIVA").Value
+                If (IsDBNull(cmRec("DelegatoPartitaIVA").Value)) = False Then
+                    txtDelegatoPartitaIVA.Text = cmRec("DelegatoPartitaIVA").Value
                 End If
 
                 'codice ua
-                If (IsDBNull(cmRec.Fields("CodiceUA").Value)) = False Then
-                    txtCodiceUA.Text = cmRec.Fields("CodiceUA").Value
+                If (IsDBNull(cmRec("CodiceUA").Value)) = False Then
+                    txtCodiceUA.Text = cmRec("CodiceUA").Value
                 End If
 
                 'Sezione doganale
-                If (IsDBNull(cmRec.Fields("SezioneDoganale").Value)) = False Then
-                    txtSezioneDoganale.Text = cmRec.Fields("SezioneDoganale").Value
+                If (IsDBNull(cmRec("SezioneDoganale").Value)) = False Then
+                    txtSezioneDoganale.Text = cmRec("SezioneDoganale").Value
                 End If
 
                 'Progressivo Sede
-                If (IsDBNull(cmRec.Fields("ProgressivoSede").Value)) = False Then
-                    txtProgressivoSede.Text = cmRec.Fields("ProgressivoSede").Value
+                If (IsDBNull(cmRec("ProgressivoSede").Value)) = False Then
+                    txtProgressivoSede.Text = cmRec("ProgressivoSede").Value
                 End If
 
                 'invio tramite entratel
@@ -385,18 +385,18 @@ L0:
             If cmRec.EOF = False Then
 
                 'Codice ua
-                If (IsDBNull(cmRec.Fields("CodiceUA").Value)) = False Then
-                    txtCodiceUA.Text = cmRec.Fields("CodiceUA").Value
+                If (IsDBNull(cmRec("CodiceUA").Value)) = False Then
+                    txtCodiceUA.Text = cmRec("CodiceUA").Value
                 End If
 
                 'Sezione doganale
-                If (IsDBNull(cmRec.Fields("SezioneDoganale").Value)) = False Then
-                    txtSezioneDoganale.Text = cmRec.Fields("SezioneDoganale").Value
+                If (IsDBNull(cmRec("SezioneDoganale").Value)) = False Then
+                    txtSezioneDoganale.Text = cmRec("SezioneDoganale").Value
                 End If
 
                 'Progressivo Sede
-                If (IsDBNull(cmRec.Fields("ProgressivoSede").Value)) = False Then
-                    txtProgressivoSede.Text = cmRec.Fields("ProgressivoSede").Value
+                If (IsDBNull(cmRec("ProgressivoSede").Value)) = False Then
+                    txtProgressivoSede.Text = cmRec("ProgressivoSede").Value
                 End If
 
             End If
@@ -409,8 +409,8 @@ L0:
                 cmRec.Open("SELECT CodiceUA FROM Anagrafiche WHERE DelegatoPartitaIVA='' AND PartitaIVA='" & FmtSQLPar(txtPartitaIVA.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
                 If cmRec.EOF = False Then
-                    If (IsDBNull(cmRec.Fields("CodiceUA").Value)) = False Then
-                        txtCodiceUA.Text = cmRec.Fields("CodiceUA").Value
+                    If (IsDBNull(cmRec("CodiceUA").Value)) = False Then
+                        txtCodiceUA.Text = cmRec("CodiceUA").Value
                     End If
                 End If
 
@@ -422,8 +422,8 @@ L0:
                 cmRec.Open("SELECT  SezioneDoganale FROM Anagrafiche WHERE DelegatoPartitaIVA='' AND PartitaIVA='" & FmtSQLPar(txtPartitaIVA.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
                 If cmRec.EOF = False Then
-                    If (IsDBNull(cmRec.Fields("SezioneDoganale").Value)) = False Then
-                        txtSezioneDoganale.Text = cmRec.Fields("SezioneDoganale").Value
+                    If (IsDBNull(cmRec("SezioneDoganale").Value)) = False Then
+                        txtSezioneDoganale.Text = cmRec("SezioneDoganale").Value
                     End If
                 End If
 
@@ -435,8 +435,8 @@ L0:
                 cmRec.Open("SELECT ProgressivoSede FROM Anagrafiche WHERE DelegatoPartitaIVA='' AND PartitaIVA='" & FmtSQLPar(txtPartitaIVA.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
                 If cmRec.EOF = False Then
-                    If (IsDBNull(cmRec.Fields("ProgressivoSede").Value)) = False Then
-                        txtProgressivoSede.Text = cmRec.Fields("ProgressivoSede").Value
+                    If (IsDBNull(cmRec("ProgressivoSede").Value)) = False Then
+                        txtProgressivoSede.Text = cmRec("ProgressivoSede").Value
                     End If
                 End If
 
@@ -468,18 +468,18 @@ L0:
             If cmRec.EOF = False Then
 
                 'Codice ua
-                If (IsDBNull(cmRec.Fields("CodiceUA").Value)) = False Then
-                    txtCodiceUA.Text = cmRec.Fields("CodiceUA").Value
+                If (IsDBNull(cmRec("CodiceUA").Value)) = False Then
+                    txtCodiceUA.Text = cmRec("CodiceUA").Value
                 End If
 
                 'Sezione doganale
-                If (IsDBNull(cmRec.Fields("SezioneDoganale").Value)) = False Then
-                    txtSezioneDoganale.Text = cmRec.Fields("SezioneDoganale").Value
+                If (IsDBNull(cmRec("SezioneDoganale").Value)) = False Then
+                    txtSezioneDoganale.Text = cmRec("SezioneDoganale").Value
                 End If
 
                 'Progressivo Sede
-                If (IsDBNull(cmRec.Fields("ProgressivoSede").Value)) = False Then
-                    txtProgressivoSede.Text = cmRec.Fields("ProgressivoSede").Value
+                If (IsDBNull(cmRec("ProgressivoSede").Value)) = False Then
+                    txtProgressivoSede.Text = cmRec("ProgressivoSede").Value
                 End If
 
             End If
@@ -491,8 +491,8 @@ L0:
                 cmRec.Open("SELECT CodiceUA FROM Anagrafiche WHERE DelegatoPartitaIVA='" & FmtSQLPar(txtDelegatoPartitaIVA.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
                 If cmRec.EOF = False Then
-                    If (IsDBNull(cmRec.Fields("CodiceUA").Value)) = False Then
-                        txtCodiceUA.Text = cmRec.Fields("CodiceUA").Value
+                    If (IsDBNull(cmRec("CodiceUA").Value)) = False Then
+                        txtCodiceUA.Text = cmRec("CodiceUA").Value
                     End If
                 End If
 
@@ -504,8 +504,8 @@ L0:
                 cmRec.Open("SELECT  SezioneDoganale FROM Anagrafiche WHERE DelegatoPartitaIVA='" & FmtSQLPar(txtDelegatoPartitaIVA.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
                 If cmRec.EOF = False Then
-                    If (IsDBNull(cmRec.Fields("SezioneDoganale").Value)) = False Then
-                        txtSezioneDoganale.Text = cmRec.Fields("SezioneDoganale").Value
+                    If (IsDBNull(cmRec("SezioneDoganale").Value)) = False Then
+                        txtSezioneDoganale.Text = cmRec("SezioneDoganale").Value
                     End If
                 End If
 
@@ -517,8 +517,8 @@ L0:
                 cmRec.Open("SELECT ProgressivoSede FROM Anagrafiche WHERE DelegatoPartitaIVA='" & FmtSQLPar(txtDelegatoPartitaIVA.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
                 If cmRec.EOF = False Then
-                    If (IsDBNull(cmRec.Fields("ProgressivoSede").Value)) = False Then
-                        txtProgressivoSede.Text = cmRec.Fields("ProgressivoSede").Value
+                    If (IsDBNull(cmRec("ProgressivoSede").Value)) = False Then
+                        txtProgressivoSede.Text = cmRec("ProgressivoSede").Value
                     End If
                 End If
 
@@ -531,9 +531,9 @@ L0:
 
                 Do While cmRec.EOF = False
 
-                    If (IsDBNull(cmRec.Fields("DelegatoRagioneSociale").Value)) = False Then
-                        If Trim(cmRec.Fields("DelegatoRagioneSociale").Value) <> "" Then
-                            txtDelegatoRagioneSociale.Text = cmRec.Fields("DelegatoRagioneSociale").Value
+                    If (IsDBNull(cmRec("DelegatoRagioneSociale").Value)) = False Then
+                        If Trim(cmRec("DelegatoRagioneSociale").Value) <> "" Then
+                            txtDelegatoRagioneSociale.Text = cmRec("DelegatoRagioneSociale").Value
                             Exit Do
                         End If
                     End If
@@ -622,16 +622,16 @@ L0:
             cmRec.Open("SELECT * FROM M_INTRA_FRONTESPIZIO WHERE PartitaIVA ='" & FmtSQLPar(txtPartitaIVA.Text) & "' AND CodiceUA=''", Base, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
             Do While cmRec.EOF = False
-                cmRec.Fields("RagioneSociale").Value = strIntestazione
-                cmRec.Fields("Nome").Value = txtNome.Text
-                cmRec.Fields("PartitaIVASigla").Value = "IT"
-                cmRec.Fields("Persona").Value = optPersona1.Checked
-                cmRec.Fields("DelegatoRagioneSociale").Value = txtDelegatoRagioneSociale.Text
-                cmRec.Fields("DelegatoPartitaIVASigla").Value = "IT"
-                cmRec.Fields("DelegatoPartitaIVA").Value = txtDelegatoPartitaIVA.Text
-                cmRec.Fields("CodiceUA").Value = txtCodiceUA.Text
-                cmRec.Fields("SezioneDoganale").Value = txtSezioneDoganale.Text
-                cmRec.Fields("ProgressivoSede").Value = txtProgressivoSede.Text
+                cmRec("RagioneSociale").Value = strIntestazione
+                cmRec("Nome").Value = txtNome.Text
+                cmRec("PartitaIVASigla").Value = "IT"
+                cmRec("Persona").Value = optPersona1.Checked
+                cmRec("DelegatoRagioneSociale").Value = txtDelegatoRagioneSociale.Text
+                cmRec("DelegatoPartitaIVASigla").Value = "IT"
+                cmRec("DelegatoPartitaIVA").Value = txtDelegatoPartitaIVA.Text
+                cmRec("CodiceUA").Value = txtCodiceUA.Text
+                cmRec("SezioneDoganale").Value = txtSezioneDoganale.Text
+                cmRec("ProgressivoSede").Value = txtProgressivoSede.Text
                 cmRec.Update()
                 cmRec.MoveNext()
             Loop

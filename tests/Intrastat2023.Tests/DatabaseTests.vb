@@ -77,7 +77,7 @@ Public Class DatabaseTests
         TestDb.Nuovo()
         basModulo.Base.Execute("INSERT INTO NATURA_TRANS_A (CODICE, DESCRIZIONE) VALUES ('1', 'Testo vecchio')")
         Converti("")
-        Dim v = GetType(basModulo).Assembly.GetName().Version
+        Dim v = Global.Intrastat2023.My.Application.Info.Version
         Assert.Equal(New Object() {Format(v.Major, "000"), Format(v.Minor, "000"), Format(v.Revision, "000")}, Leggi("SELECT Major, Minor, Revision FROM Release").Single())
         Dim natura = Leggi("SELECT CODICE, DESCRIZIONE FROM NATURA_TRANS_A ORDER BY CODICE")
         Assert.Equal(16, natura.Count)
