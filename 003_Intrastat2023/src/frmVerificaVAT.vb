@@ -436,6 +436,6 @@ Errore:
     End Sub
 
     Private Sub BarButtonItemEsci_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItemEsci.ItemClick
-        Me.Dispose()
+        Me.Close() ' Close ends ShowDialog (Mono leaves frmModello disabled after a bare Dispose); FormClosed disposes
     End Sub
 End Class
