@@ -240,6 +240,7 @@ Partial Class frmAbout
         Me.Controls.Add(Me.PictureBoxOnda)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.IconOptions.Image = My.Resources.Resources.ZallaFenIntrastat
+        Me.KeyPreview = True
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmAbout"

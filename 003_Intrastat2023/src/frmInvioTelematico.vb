@@ -367,7 +367,7 @@ L0:
                                     ' and that digit comes back as a letter from LNeg, keeping 13
                                     ' positions like the positive branch. Example: -1234 gives the
                                     ' digits 123 followed by "t".
-                                    record(17) = FormattaNumero(Strings.Left(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1), Len(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1)) - 1), 12) & LNeg(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1))
+                                    record(17) = FormattaNumero(Strings.Left(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1), Len(CStr(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1))) - 1), 12) & LNeg(RSModelli.Fields("AMMONTARERIGHE2").Value * (-1))
                                 Else
                                     record(17) = FormattaNumero(RSModelli.Fields("AMMONTARERIGHE2").Value, 13)
                                 End If
