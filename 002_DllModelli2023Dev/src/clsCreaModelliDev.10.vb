@@ -142,9 +142,14 @@ Partial Public Class clsCreaModelliDev
     nX = nX + 14
     lRiga += 1
 
+    ' The eleventh VAT digit, Dato(16), as IniziaStampa fills it.
+    pPunto = New PointF(nX, nY)
+    pPuntoPdf = ConvertCoordinates(pPunto, oPagina, 96, 96)
+    oGraphics.DrawString(Dato(lRiga), oFont, oBrush, pPuntoPdf)
+    lRiga += 1
+
     ' Detail rows start here. Every row uses the same twelve x positions, from 40 to 730. The cell
-    ' at row r, column c reads Dato(16 + (r - 1) * 12 + (c - 1)). For row 8, column 12 that gives
-    ' 16 + 84 + 11 = 111.
+    ' at row r, column c reads Dato(17 + (r - 1) * 12 + (c - 1)).
     nY = 247
 
     pPunto = New PointF(40, nY)

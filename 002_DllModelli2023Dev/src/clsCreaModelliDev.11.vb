@@ -145,8 +145,14 @@ Partial Public Class clsCreaModelliDev
         p = New PointF(PosX, PosY)
         tmpPdfPoint = ConvertCoordinates(p, page, 96, 96)
         g.DrawString(Dato(I), Font, Brush, tmpPdfPoint)
+        ' The eleventh VAT digit, Dato(16), as IniziaStampa fills it.
+        PosX = PosX + 15
+        I = I + 1
+        p = New PointF(PosX, PosY)
+        tmpPdfPoint = ConvertCoordinates(p, page, 96, 96)
+        g.DrawString(Dato(I), Font, Brush, tmpPdfPoint)
 
-        ' First table row, indices 16 to 26. Every row uses the same eleven X positions: 40, 70,
+        ' First table row, indices 17 to 27. Every row uses the same eleven X positions: 40, 70,
         ' 129, 222, 290, 405, 480, 590, 660, 730, 786.
         PosY = 227
 

@@ -176,7 +176,15 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Table row 1 at y = 244, Dato(16) to Dato(30). Every row uses the same 15 x positions:
+        ' The eleventh VAT digit, Dato(16), as IniziaStampa fills it.
+        Colo += 15
+        Rig += 1
+        lx = Colo
+        pointA = New PointF(lx, ly)
+        pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
+        gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
+
+        ' Table row 1 at y = 244, Dato(17) to Dato(31). Every row uses the same 15 x positions:
         ' 30, 69, 113, 151, 221, 265, 298, 377, 449, 524, 586, 649, 694, 749, 795. Moving a column
         ' means changing that x in all 15 row blocks.
         ly = 244

@@ -75,6 +75,25 @@ Public Class StampaTests
     End Sub
 
     <Fact>
+    Public Sub Intra2RigaTerStampataDallaPrimaColonna()
+        TestDb.Nuovo()
+        Dim id = Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Beta Spa", "Nome", "", "PartitaIVA", "01234567899",
+                          "Persona", False, "DelegatoPartitaIVA", "", "DelegatoRagioneSociale", "", "TIPO", "A", "ANNO", "23", "PERIODICITA", "M",
+                          "PERIODO", "03", "CONTENUTOELENCHI", "0", "CASIPARTICOLARI", "0", "NRIGHE1", 0, "NRIGHE2", 1, "NRIGHE3", 0, "NRIGHE4", 0,
+                          "NRIGHE5", 0, "AMMONTARERIGHE1", 0, "AMMONTARERIGHE2", 300, "AMMONTARERIGHE3", 0, "AMMONTARERIGHE4", 0, "NRIFERIMENTO", 0)
+        Aggiungi("M_INTRA_2_TER", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", 1, "C02MESE", 2, "C03TRIMESTRE", 0,
+                 "C04ANNO", 22, "C05STATO", "DE", "C06CODICEIVA", "123456789", "C07SEGNO", "+", "C08AMMONTAREEURO", 300, "C09AMMONTAREVALUTA", 0,
+                 "C10NATURATRANS", "1", "C11NOMENCLATURA", "84713000", "C12VALSTATEURO", 300)
+        Dim cartella = CartellaNuova()
+
+        Assert.True(Stampa(ModelliDelProgramma(), id, cartella))
+        ' The row begins with its progressive, and the heading holds all eleven VAT digits.
+        Dim testo = TestoPdf(Path.Combine(cartella, "mod_intra.pdf"))
+        Assert.Matches("(?m)^\s*1\s+2\s+0\s+22\s+DE\s+123456789\s+\+\s+300", testo)
+        Assert.Matches("0\s+1\s+2\s+3\s+4\s+5\s+6\s+7\s+8\s+9\s+9", testo)
+    End Sub
+
+    <Fact>
     Public Sub ModelloMancanteNonStampa()
         TestDb.Nuovo()
         Dim modelli = CartellaNuova()
