@@ -19,7 +19,7 @@ Public Class frmTabelle
         Tabella = rtTabella
         NCampi = rtNCampi
         LunghezzaCodice = rtLunghezzaCodice
-        ' Un elenco già aperto viene ricaricato con la nuova tabella.
+        ' A window already open is reloaded with the new table.
         If Visible Then frmTabelle_Load(Me, EventArgs.Empty)
     End Sub
 

@@ -74,6 +74,8 @@ Namespace DevExpress.XtraGrid
                 AddHandler barra.VisibleChanged, Sub(s, e) Impagina()
             Next
             AddHandler mFindBox.TextChanged, Sub(s, e) ApplicaRicerca()
+            ' The navigator's menu serves the rows when the grid has none of its own.
+            AddHandler mNavigator.ContextMenuStripChanged, Sub(s, e) mGrid.ContextMenuStrip = If(ContextMenuStrip, mNavigator.ContextMenuStrip)
         End Sub
 
         Public Property DataSource As Object
@@ -128,7 +130,7 @@ Namespace DevExpress.XtraGrid
         End Sub
 
         Protected Overrides Sub OnContextMenuStripChanged(e As EventArgs)
-            mGrid.ContextMenuStrip = ContextMenuStrip
+            mGrid.ContextMenuStrip = If(ContextMenuStrip, mNavigator.ContextMenuStrip)
             MyBase.OnContextMenuStripChanged(e)
         End Sub
 
