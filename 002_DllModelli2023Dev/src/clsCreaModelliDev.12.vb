@@ -7,9 +7,9 @@ Partial Public Class clsCreaModelliDev
 
     ''' <summary>
     ''' Draws one filled INTRA-2 quinquies page from Dato onto the last page of the blank template,
-    ''' then hands the document to SalvaFile. Dato is read from index 1 to 241, so it needs at least
-    ''' 242 elements, and index 0 is never drawn. Indices 1-15 are the header line, 16-240 are 15
-    ''' table rows of 15 fields each, and 241 is a single field under the table.
+    ''' then hands the document to SalvaFile. Dato is read from index 1 to 242, so it needs at least
+    ''' 243 elements, and index 0 is never drawn. Indices 1-16 are the header line, 17-241 are 15
+    ''' table rows of 15 fields each, and 242 is a single field under the table.
     ''' </summary>
     Sub CreaIntra2Allegato5(Dato() As String)
 
@@ -19,7 +19,7 @@ Partial Public Class clsCreaModelliDev
         ' saving go on.
         On Error GoTo gestioneErr
 
-        ' Dato(17) is the second field of the first table row. If it is Nothing or empty, the
+        ' Dato(17) is the first field of the first table row. If it is Nothing or empty, the
         ' method returns before the template is opened, so no file is produced at all. Only this
         ' one field is checked; blank fields in later rows are still drawn as they are.
         If Dato(17) Is Nothing Then Exit Sub
@@ -61,7 +61,7 @@ Partial Public Class clsCreaModelliDev
         ' Inserting or removing a draw anywhere shifts every later field into the wrong box.
         Rig = 1
 
-        ' Header line: Dato(1) to Dato(15) all sit on y = 144, and only x changes between them.
+        ' Header line: Dato(1) to Dato(16) all sit on y = 144, and only x changes between them.
         ly = 144
         lx = 234
 
@@ -96,8 +96,8 @@ Partial Public Class clsCreaModelliDev
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
         ' From here the header x comes from Colo instead of fixed numbers. The first two steps are
-        ' 13 and the rest are 15. Dato(6) to Dato(15) land at 527, 540, 553, 568, 583, 598, 613,
-        ' 628, 643, 658.
+        ' 13 and the rest are 15. Dato(6) to Dato(16) land at 527, 540, 553, 568, 583, 598, 613,
+        ' 628, 643, 658, 673.
         Colo = 527
         Rig += 1
         lx = Colo
@@ -169,14 +169,6 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        Colo += 15
-        Rig += 1
-        lx = Colo
-        pointA = New PointF(lx, ly)
-        pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
-        gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
-
-        ' The eleventh VAT digit, Dato(16), as IniziaStampa fills it.
         Colo += 15
         Rig += 1
         lx = Colo
@@ -278,8 +270,8 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 2: the y step of 23 gives y = 267, with Dato(31) to Dato(45). Row n sits at 244 + 23
-        ' × (n − 1) and starts at index 16 + 15 × (n − 1).
+        ' Row 2: the y step of 23 gives y = 267, with Dato(32) to Dato(46). Row n sits at 244 + 23
+        ' × (n − 1) and starts at index 17 + 15 × (n − 1).
         ly += 23
         Rig += 1
         lx = 30
@@ -371,7 +363,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 3 at y = 290, Dato(46) to Dato(60).
+        ' Row 3 at y = 290, Dato(47) to Dato(61).
         ly += 23
         Rig += 1
         lx = 30
@@ -463,7 +455,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 4 at y = 313, Dato(61) to Dato(75).
+        ' Row 4 at y = 313, Dato(62) to Dato(76).
         ly += 23
         Rig += 1
         lx = 30
@@ -555,7 +547,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 5 at y = 336, Dato(76) to Dato(90).
+        ' Row 5 at y = 336, Dato(77) to Dato(91).
         ly += 23
         Rig += 1
         lx = 30
@@ -647,7 +639,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 6 at y = 359, Dato(91) to Dato(105).
+        ' Row 6 at y = 359, Dato(92) to Dato(106).
         ly += 23
         Rig += 1
         lx = 30
@@ -739,7 +731,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 7 at y = 382, Dato(106) to Dato(120).
+        ' Row 7 at y = 382, Dato(107) to Dato(121).
         ly += 23
         Rig += 1
         lx = 30
@@ -831,7 +823,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 8 at y = 405, Dato(121) to Dato(135).
+        ' Row 8 at y = 405, Dato(122) to Dato(136).
         ly += 23
         Rig += 1
         lx = 30
@@ -923,7 +915,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 9 at y = 428, Dato(136) to Dato(150).
+        ' Row 9 at y = 428, Dato(137) to Dato(151).
         ly += 23
         Rig += 1
         lx = 30
@@ -1015,7 +1007,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 10 at y = 451, Dato(151) to Dato(165).
+        ' Row 10 at y = 451, Dato(152) to Dato(166).
         ly += 23
         Rig += 1
         lx = 30
@@ -1107,7 +1099,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 11 at y = 474, Dato(166) to Dato(180).
+        ' Row 11 at y = 474, Dato(167) to Dato(181).
         ly += 23
         Rig += 1
         lx = 30
@@ -1199,7 +1191,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 12 at y = 497, Dato(181) to Dato(195).
+        ' Row 12 at y = 497, Dato(182) to Dato(196).
         ly += 23
         Rig += 1
         lx = 30
@@ -1291,7 +1283,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 13 at y = 520, Dato(196) to Dato(210).
+        ' Row 13 at y = 520, Dato(197) to Dato(211).
         ly += 23
         Rig += 1
         lx = 30
@@ -1383,7 +1375,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 14 at y = 543, Dato(211) to Dato(225).
+        ' Row 14 at y = 543, Dato(212) to Dato(226).
         ly += 23
         Rig += 1
         lx = 30
@@ -1475,7 +1467,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' Row 15, the last table row, at y = 566, Dato(226) to Dato(240). The table has a fixed 15
+        ' Row 15, the last table row, at y = 566, Dato(227) to Dato(241). The table has a fixed 15
         ' rows; values for a 16th row would need another block here, not more array entries.
         ly += 23
         Rig += 1
@@ -1568,7 +1560,7 @@ Partial Public Class clsCreaModelliDev
         pointC = basCostanti.ConvertCoordinates(pointA, pg, 96, 96)
         gr.DrawString(Dato(Rig), FontStr, Pen, pointC)
 
-        ' One line below the table, y = 589, comes a single field, Dato(241). It uses x = 377, the
+        ' One line below the table, y = 589, comes a single field, Dato(242). It uses x = 377, the
         ' same as the eighth table column, so it lines up under that column.
         ly += 23
         Rig += 1

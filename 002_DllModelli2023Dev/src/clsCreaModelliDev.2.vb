@@ -323,7 +323,7 @@ Partial Public Class clsCreaModelliDev
                     TotaleImporto = 0
                     Rs = New Recordset
                     ' ORDER BY C01PROGRESSIVO decides which rows share a page. Rows fill pages
-                    ' strictly in progressive order, ten per page.
+                    ' strictly in progressive order, nine per page, as many as the template's rows.
                     Rs.Open("SELECT * FROM M_INTRA_1_BIS WHERE ID=" & Val(Idc) & " ORDER BY C01PROGRESSIVO", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
 
                     If Rs.EOF = False Then
@@ -356,15 +356,15 @@ Partial Public Class clsCreaModelliDev
                         ValEleIntra1Allegato2(15) = ListaStampata(10)
                         ValEleIntra1Allegato2(16) = ListaStampata(11)
 
-                        ' Incremento is the row position on the current page, from 1 to 10. It is
+                        ' Incremento is the row position on the current page, from 1 to 9. It is
                         ' reset at the start of each section so a new section always begins at its
                         ' first row slot.
                         Incremento = 1
                         While Rs.EOF = False
-                            ' Maps the row position on the page (1 to 10) to the index of its
+                            ' Maps the row position on the page (1 to 9) to the index of its
                             ' first cell. The stride is 15 cells per row: slot = 17 + (Incremento
-                            ' - 1) * 15. Row 4 starts at 62, and row 10 starts at 152 and ends at
-                            ' 166, just below the total cell 167 and the array's upper bound.
+                            ' - 1) * 15. Row 4 starts at 62, and row 9 starts at 137 and ends at
+                            ' 151, just below the total cell 152 that CreaIntra1Allegato2 reads.
                             ' Cases are string literals compared with a Short, so the match
                             ' depends on implicit conversion and Option Strict Off.
                             Select Case Incremento
@@ -416,16 +416,16 @@ Partial Public Class clsCreaModelliDev
                                 TotaleImporto = TotaleImporto + Rs.Fields("C04AMMONTAREEURO").Value
                             End If
 
-                            ' The tenth row fills the page. The page total cell is filled or
+                            ' The ninth row fills the page. The page total cell is filled or
                             ' blanked first, and only then is the page built. TotaleImporto is not
                             ' reset here, so any total printed is cumulative from the first row of
                             ' the section, not a per-page sum. Incremento goes back to 1, so the
                             ' next row lands in slot 17 of a fresh page.
-                            If Incremento = 10 Then
+                            If Incremento = 9 Then
                                 If Rs.RecordCount > Incremento Then
-                                    ValEleIntra1Allegato2(167) = ""
+                                    ValEleIntra1Allegato2(152) = ""
                                 Else
-                                    ValEleIntra1Allegato2(167) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                                    ValEleIntra1Allegato2(152) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                                 End If
                                 Incremento = 1
                                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -448,11 +448,11 @@ Partial Public Class clsCreaModelliDev
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                     frmProg.Refresh()
                     ' Builds the last, partly filled page. The full section total is always
-                    ' written here. A section whose rows are an exact multiple of ten has already
+                    ' written here. A section whose rows are an exact multiple of nine has already
                     ' been printed by the loop before this call runs. When the table has no rows
                     ' for this ID, the header block above is skipped but one page is still built,
                     ' with a total of 0.
-                    ValEleIntra1Allegato2(167) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                    ValEleIntra1Allegato2(152) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                     CreaIntra1Allegato2(ValEleIntra1Allegato2)
                     '==========================================================================================================
                     '==========================================================================================================
@@ -490,9 +490,9 @@ Partial Public Class clsCreaModelliDev
                         While Rs.EOF = False
 
                             ' The stride is 12 cells per row: slot = 17 + (Incremento - 1) * 12.
-                            ' Row 10 starts at 125 and ends at 136, followed by the sign at 137
-                            ' and the total at 138. Entries 139 to 167 are not written in this
-                            ' section.
+                            ' Nine rows per page: row 9 starts at 113 and ends at 124, followed by
+                            ' the sign at 125 and the total at 126. Entries 127 to 167 are not
+                            ' written in this section.
                             Select Case Incremento
                                 Case "1"
                                     IndiceMaschera = 17
@@ -539,23 +539,23 @@ Partial Public Class clsCreaModelliDev
                             End If
 
 
-                            If Incremento = 10 Then
+                            If Incremento = 9 Then
                                 If Rs.RecordCount > Incremento Then
-                                    ValEleIntra1Allegato3(138) = ""
+                                    ValEleIntra1Allegato3(126) = ""
                                 Else
-                                    ValEleIntra1Allegato3(138) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                                    ValEleIntra1Allegato3(126) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                                 End If
-                                ' The sign cell 137 follows the total cell 138. When the total is
+                                ' The sign cell 125 follows the total cell 126. When the total is
                                 ' blanked, the sign is blanked too, so a page never shows a sign
                                 ' without an amount.
-                                If Len(ValEleIntra1Allegato3(138)) > 0 Then
+                                If Len(ValEleIntra1Allegato3(126)) > 0 Then
                                     If TotaleImporto < 0 Then
-                                        ValEleIntra1Allegato3(137) = "-"
+                                        ValEleIntra1Allegato3(125) = "-"
                                     Else
-                                        ValEleIntra1Allegato3(137) = "+"
+                                        ValEleIntra1Allegato3(125) = "+"
                                     End If
                                 Else
-                                    ValEleIntra1Allegato3(137) = ""
+                                    ValEleIntra1Allegato3(125) = ""
                                 End If
 
 
@@ -578,11 +578,11 @@ Partial Public Class clsCreaModelliDev
                     frmProg.Refresh()
                     ' After the loop the sign is always set. A total of exactly zero prints "+".
                     If TotaleImporto < 0 Then
-                        ValEleIntra1Allegato3(137) = "-"
+                        ValEleIntra1Allegato3(125) = "-"
                     Else
-                        ValEleIntra1Allegato3(137) = "+"
+                        ValEleIntra1Allegato3(125) = "+"
                     End If
-                    ValEleIntra1Allegato3(138) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                    ValEleIntra1Allegato3(126) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                     CreaIntra1Allegato3(ValEleIntra1Allegato3)
                     '==========================================================================================================
                     '==========================================================================================================
@@ -620,8 +620,8 @@ Partial Public Class clsCreaModelliDev
                         While Rs.EOF = False
 
                             ' The stride is 10 cells per row: slot = 17 + (Incremento - 1) * 10.
-                            ' Row 10 starts at 107 and ends at 116, and the total goes in 117, the
-                            ' array's upper bound.
+                            ' Nine rows per page: row 9 starts at 97 and ends at 106, and the
+                            ' total goes in 107.
                             Select Case Incremento
                                 Case "1"
                                     IndiceMaschera = 17
@@ -666,11 +666,11 @@ Partial Public Class clsCreaModelliDev
                             ValEleIntra1Allegato4(IndiceMaschera + 9) = FormattaADestra(Rs.Fields("C10PAESEPAG").Value, 2)
                             TotaleImporto = TotaleImporto + Rs.Fields("C04AMMONTAREEURO").Value
 
-                            If Incremento = 10 Then
+                            If Incremento = 9 Then
                                 If Rs.RecordCount > Incremento Then
-                                    ValEleIntra1Allegato4(117) = ""
+                                    ValEleIntra1Allegato4(107) = ""
                                 Else
-                                    ValEleIntra1Allegato4(117) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                                    ValEleIntra1Allegato4(107) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                                 End If
                                 Incremento = 1
                                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -689,7 +689,7 @@ Partial Public Class clsCreaModelliDev
                     Rs = Nothing
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                     frmProg.Refresh()
-                    ValEleIntra1Allegato4(117) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                    ValEleIntra1Allegato4(107) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                     CreaIntra1Allegato4(ValEleIntra1Allegato4)
                     '==========================================================================================================
                     '==========================================================================================================
@@ -839,8 +839,8 @@ Partial Public Class clsCreaModelliDev
                     End If
 
                     While Rs.EOF = False
-                        ' The stride is 6 cells per row: slot = 17 + (Incremento - 1) * 6. Row 10
-                        ' starts at 71 and ends at 76. This section keeps no amount and no total.
+                        ' The stride is 6 cells per row: slot = 17 + (Incremento - 1) * 6. Nine rows
+                        ' per page, row 9 ends at 70. This section keeps no amount and no total.
                         Select Case Incremento
                             Case "1"
                                 IndiceMaschera = 17
@@ -876,7 +876,7 @@ Partial Public Class clsCreaModelliDev
                         ValEleIntra1Allegato6(IndiceMaschera + 4) = Rs.Fields("C05STATO").Value
                         ValEleIntra1Allegato6(IndiceMaschera + 5) = Rs.Fields("C06CODICEIVA").Value
 
-                        If Incremento = 10 Then
+                        If Incremento = 9 Then
                             Incremento = 1
                             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                             frmProg.Refresh()
@@ -936,8 +936,8 @@ Partial Public Class clsCreaModelliDev
                         Incremento = 1
                         While Rs.EOF = False
                             ' The stride is 16 cells per row: slot = 17 + (Incremento - 1) * 16.
-                            ' Row 10 starts at 161 and ends at 176, and the total goes in 177. The
-                            ' array reaches 209, the last cell CreaIntra2Allegato2 reads.
+                            ' Row 10 starts at 161 and ends at 176. The template has room for 12
+                            ' rows, so the total goes in 209, the last cell CreaIntra2Allegato2 reads.
                             Select Case Incremento
                                 Case "1"
                                     IndiceMaschera = 17
@@ -981,9 +981,9 @@ Partial Public Class clsCreaModelliDev
                             TotaleImporto = TotaleImporto + Rs.Fields("C04AMMONTAREEURO").Value
                             If Incremento = 10 Then
                                 If Rs.RecordCount > Incremento Then
-                                    ValEleIntra2Allegato1(177) = ""
+                                    ValEleIntra2Allegato1(209) = ""
                                 Else
-                                    ValEleIntra2Allegato1(177) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                                    ValEleIntra2Allegato1(209) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                                 End If
                                 Incremento = 1
                                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -1008,7 +1008,7 @@ Partial Public Class clsCreaModelliDev
                     Rs = Nothing
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                     frmProg.Refresh()
-                    ValEleIntra2Allegato1(177) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                    ValEleIntra2Allegato1(209) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                     CreaIntra2Allegato2(ValEleIntra2Allegato1)
 
                     '==========================================================================================================
@@ -1047,8 +1047,8 @@ Partial Public Class clsCreaModelliDev
                         Incremento = 1
                         While Rs.EOF = False
                             ' The stride is 12 cells per row, the same layout as the INTRA1 TER
-                            ' section. Row 10 ends at 136, the sign goes in 137 and the total in
-                            ' 138, the array's upper bound.
+                            ' section. Eight rows per page: row 8 ends at 112, the sign goes in 113
+                            ' and the total in 114.
                             Select Case Incremento
                                 Case "1"
                                     IndiceMaschera = 17
@@ -1092,21 +1092,21 @@ Partial Public Class clsCreaModelliDev
                                 TotaleImporto = TotaleImporto + Rs.Fields("C08AMMONTAREEURO").Value
                             End If
 
-                            If Incremento = 10 Then
+                            If Incremento = 8 Then
                                 If Rs.RecordCount > Incremento Then
-                                    ValEleIntra2Allegato2(138) = ""
+                                    ValEleIntra2Allegato2(114) = ""
                                 Else
-                                    ValEleIntra2Allegato2(138) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                                    ValEleIntra2Allegato2(114) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                                 End If
                                 Incremento = 1
-                                If Len(ValEleIntra2Allegato2(138)) > 0 Then
+                                If Len(ValEleIntra2Allegato2(114)) > 0 Then
                                     If TotaleImporto < 0 Then
-                                        ValEleIntra2Allegato2(137) = "-"
+                                        ValEleIntra2Allegato2(113) = "-"
                                     Else
-                                        ValEleIntra2Allegato2(137) = "+"
+                                        ValEleIntra2Allegato2(113) = "+"
                                     End If
                                 Else
-                                    ValEleIntra2Allegato2(137) = ""
+                                    ValEleIntra2Allegato2(113) = ""
                                 End If
 
                                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -1126,11 +1126,11 @@ Partial Public Class clsCreaModelliDev
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                     frmProg.Refresh()
                     If TotaleImporto < 0 Then
-                        ValEleIntra2Allegato2(137) = "-"
+                        ValEleIntra2Allegato2(113) = "-"
                     Else
-                        ValEleIntra2Allegato2(137) = "+"
+                        ValEleIntra2Allegato2(113) = "+"
                     End If
-                    ValEleIntra2Allegato2(138) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                    ValEleIntra2Allegato2(114) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                     CreaIntra2Allegato3(ValEleIntra2Allegato2)
                     '==========================================================================================================
                     '==========================================================================================================
@@ -1169,8 +1169,8 @@ Partial Public Class clsCreaModelliDev
                         While Rs.EOF = False
 
                             ' The stride is 11 cells per row: slot = 17 + (Incremento - 1) * 11.
-                            ' Row 10 starts at 116 and ends at 126, and the total goes in 127.
-                            ' Entries 128 to 130 are not written.
+                            ' Eight rows per page: row 8 starts at 94 and ends at 104, and the
+                            ' total goes in 105.
                             Select Case Incremento
                                 Case "1"
                                     IndiceMaschera = 17
@@ -1211,15 +1211,15 @@ Partial Public Class clsCreaModelliDev
                             ValEleIntra2Allegato3(IndiceMaschera + 10) = Rs.Fields("C11PAESEPAG").Value
                             TotaleImporto = TotaleImporto + Rs.Fields("C04AMMONTAREEURO").Value
 
-                            If Incremento = 10 Then
+                            If Incremento = 8 Then
 
                                 If Rs.RecordCount > Incremento Then
                                     ' Same paging rule as the other sections: the total cell is
                                     ' blanked or filled and then the page is built. Here the total
-                                    ' goes in cell 127.
-                                    ValEleIntra2Allegato3(127) = ""
+                                    ' goes in cell 105.
+                                    ValEleIntra2Allegato3(105) = ""
                                 Else
-                                    ValEleIntra2Allegato3(127) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                                    ValEleIntra2Allegato3(105) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                                 End If
                                 Incremento = 1
                                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -1238,7 +1238,7 @@ Partial Public Class clsCreaModelliDev
                     Rs = Nothing
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                     frmProg.Refresh()
-                    ValEleIntra2Allegato3(127) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
+                    ValEleIntra2Allegato3(105) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
                     CreaIntra2Allegato4(ValEleIntra2Allegato3)
                     '==========================================================================================================
                     '==========================================================================================================
@@ -1276,7 +1276,7 @@ Partial Public Class clsCreaModelliDev
                         Incremento = 1
                         While Rs.EOF = False
                             ' The stride is 15 cells per row: slot = 17 + (Incremento - 1) * 15.
-                            ' Row 10 starts at 152 and ends at 166, and the total goes in 167.
+                            ' Row 10 ends at 166. The template has room for 15 rows, so the total goes in 242.
                             Select Case Incremento
                                 Case "1"
                                     IndiceMaschera = 17
@@ -1325,9 +1325,9 @@ Partial Public Class clsCreaModelliDev
 
                             If Incremento = 10 Then
                                 If Rs.RecordCount > Incremento Then
-                                    ValEleIntra2Allegato5(167) = ""
+                                    ValEleIntra2Allegato5(242) = ""
                                 Else
-                                    ValEleIntra2Allegato5(167) = FormatNumber(TotaleImporto, 0)
+                                    ValEleIntra2Allegato5(242) = FormatNumber(TotaleImporto, 0)
                                 End If
                                 Incremento = 1
 
@@ -1348,7 +1348,7 @@ Partial Public Class clsCreaModelliDev
                     Rs = Nothing
                     ' The full section total is set before the last page is built, so the final
                     ' page always carries it.
-                    ValEleIntra2Allegato5(167) = FormatNumber(TotaleImporto, 0)
+                    ValEleIntra2Allegato5(242) = FormatNumber(TotaleImporto, 0)
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                     frmProg.Refresh()
                     CreaIntra2Allegato5(ValEleIntra2Allegato5)

@@ -15,9 +15,9 @@ Partial Public Class clsCreaModelliDev
 
 
     ''' <summary>
-    ''' Fills the annex from Dato and saves it. Layout of Dato, by index: 1 to 17 are header fields,
-    ''' 18 to 125 are nine table rows of 12 fields each, and 126 and 127 are two values printed
-    ''' below the table. Dato(0) is never read, so the array needs an upper bound of at least 127.
+    ''' Fills the annex from Dato and saves it. Layout of Dato, by index: 1 to 16 are header fields,
+    ''' 17 to 124 are nine table rows of 12 fields each, and 125 and 126 are two values printed
+    ''' below the table. Dato(0) is never read, so the array needs an upper bound of at least 126.
     ''' </summary>
     Public Sub CreaIntra1Allegato3(Dato() As String)
 
@@ -25,8 +25,8 @@ Partial Public Class clsCreaModelliDev
         ' the Dato(17) read.
         On Error GoTo errHandler
 
-        ' Only the last header field is checked. If it is missing, the method returns before the
-        ' template is loaded, and no file is saved.
+        ' Only the first row's progressive is checked. If it is missing, the method returns
+        ' before the template is loaded, and no file is saved.
         If Dato(17) Is Nothing Then Exit Sub
         If Len(Dato(17)) = 0 Then Exit Sub
 
@@ -62,7 +62,7 @@ Partial Public Class clsCreaModelliDev
         Dim i As Short
 
         i = 1
-        ' Header baseline. All 17 header fields share this Y.
+        ' Header baseline. All 16 header fields share this Y.
         Y = 139
         ' Nel caso di un identificativo fiscale italiano
         StartingPoint = New PointF(259, Y)
@@ -95,7 +95,7 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        ' The first four boxes are 11 apart: X = 510, 521, 532, 543 for Dato(6) to Dato(9).
+        ' The first three boxes are 11 apart: X = 510, 521, 532 for Dato(6) to Dato(8).
         X = X + 11  '(NE*) 
         i = i + 1 '- in casella
         StartingPoint = New PointF(X, Y)
@@ -108,14 +108,8 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        X = X + 11 'At13
-        i = i + 1 '- in casella
-        StartingPoint = New PointF(X, Y)
-        EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
-        g.DrawString(Dato(i), objFont1, sb, EndingPoint)
-
-        ' From here the step is 13: X = 556, 569, 582, 595, 608, 621, 634, 647 for Dato(10) to
-        ' Dato(17).
+        ' From here the step is 13: X = 545, 558, 571, 584, 597, 610, 623, 636 for Dato(9) to
+        ' Dato(16).
         X = X + 13   'K/G 
         i = i + 1
         StartingPoint = New PointF(X, Y)
@@ -169,7 +163,7 @@ Partial Public Class clsCreaModelliDev
 
         Y = 224
 
-        ' First table row at Y = 224. i is 18 here, the first index after the 17 header fields.
+        ' First table row at Y = 224. i is 17 here, the first index after the 16 header fields.
         i = i + 1
         ' Each row uses the same 12 column X values: 56, 87, 133, 172, 234, 286, 378, 426, 528,
         ' 558, 589, 700. A change to a column must be repeated in all nine rows.
@@ -230,8 +224,8 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        ' Rows 1 to 5 are 21 apart: Y = 224, 245, 266, 287, 308. This row takes Dato(30) to
-        ' Dato(41).
+        ' Rows 1 to 5 are 21 apart: Y = 224, 245, 266, 287, 308. This row takes Dato(29) to
+        ' Dato(40).
         Y = Y + 21
         i = i + 1
         StartingPoint = New PointF(56, Y)
@@ -291,7 +285,7 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        ' Third row, Dato(42) to Dato(53).
+        ' Third row, Dato(41) to Dato(52).
         Y = Y + 21
         i = i + 1
         StartingPoint = New PointF(56, Y)
@@ -351,7 +345,7 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        ' Fourth row, Dato(54) to Dato(65).
+        ' Fourth row, Dato(53) to Dato(64).
         Y = Y + 21
         i = i + 1
         StartingPoint = New PointF(56, Y)
@@ -411,7 +405,7 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        ' Fifth row, Dato(66) to Dato(77).
+        ' Fifth row, Dato(65) to Dato(76).
         Y = Y + 21
         i = i + 1
         StartingPoint = New PointF(56, Y)
@@ -472,7 +466,7 @@ Partial Public Class clsCreaModelliDev
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
         ' The spacing drops to 19 from the sixth row on: Y = 327, 346, 365, 384. This row takes
-        ' Dato(78) to Dato(89).
+        ' Dato(77) to Dato(88).
         Y = Y + 19
         i = i + 1
         StartingPoint = New PointF(56, Y)
@@ -532,7 +526,7 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        ' Seventh row, Dato(90) to Dato(101).
+        ' Seventh row, Dato(89) to Dato(100).
         Y = Y + 19
         i = i + 1
         StartingPoint = New PointF(56, Y)
@@ -592,7 +586,7 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        ' Eighth row, Dato(102) to Dato(113).
+        ' Eighth row, Dato(101) to Dato(112).
         Y = Y + 19
         i = i + 1
         StartingPoint = New PointF(56, Y)
@@ -652,7 +646,7 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        ' Ninth and last row at Y = 384, Dato(114) to Dato(125).
+        ' Ninth and last row at Y = 384, Dato(113) to Dato(124).
         Y = Y + 19
         i = i + 1
         StartingPoint = New PointF(56, Y)
@@ -712,7 +706,7 @@ Partial Public Class clsCreaModelliDev
         EndingPoint = basCostanti.ConvertCoordinates(StartingPoint, objPDFPage, 96, 96)
         g.DrawString(Dato(i), objFont1, sb, EndingPoint)
 
-        ' Two values below the table, Dato(126) and Dato(127). They sit at an absolute Y of 424,
+        ' Two values below the table, Dato(125) and Dato(126). They sit at an absolute Y of 424,
         ' 40 below the last row. They share X with the row columns at 378 and 426, so those
         ' columns and these two must move together.
         i = i + 1

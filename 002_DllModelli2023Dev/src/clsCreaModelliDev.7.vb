@@ -4,17 +4,17 @@ Imports System.Windows.Forms
 
 Partial Public Class clsCreaModelliDev
     ''' <summary>
-    ''' Writes the annex onto the last page of the template. Dato must have at least 157 elements,
-    ''' because indices 1 to 156 are all read. Dato(0) is never read. Dato(1) to Dato(15) form the
-    ''' header. Ten rows of fourteen values follow, with row k using Dato(16 + 14*(k-1)) to Dato(29
-    ''' + 14*(k-1)). Dato(156) is the closing total.
+    ''' Writes the annex onto the last page of the template. Dato must have at least 158 elements,
+    ''' because indices 1 to 157 are all read. Dato(0) is never read. Dato(1) to Dato(16) form the
+    ''' header. Ten rows of fourteen values follow, with row k using Dato(17 + 14*(k-1)) to Dato(30
+    ''' + 14*(k-1)). Dato(157) is the closing total.
     ''' </summary>
     Public Sub CreaIntra1Allegato5(ByVal Dato() As String)
         ' Every failure, including an index outside Dato, jumps to L0. What happens next depends
         ' on what GestioneERRORE returns there.
         On Error GoTo L0
 
-        ' Dato(17) is the second column of the first row. If it is Nothing or empty, the method
+        ' Dato(17) is the first column of the first row. If it is Nothing or empty, the method
         ' returns before the template is opened, so no file is written. A Dato with fewer than 18
         ' elements fails here and goes to L0 instead.
         If IsNothing(Dato(17)) Then Exit Sub
@@ -80,8 +80,8 @@ Partial Public Class clsCreaModelliDev
         PointLocal = New PointF(413, ProgB)
         PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        ' From here ProgC is the x of a run of single-character cells. The first five are 13
-        ' apart: 511, 524, 537, 550, 563, 576, holding Dato(6) to Dato(11).
+        ' From here ProgC is the x of a run of single-character cells. The first seven are 13
+        ' apart: 511, 524, 537, 550, 563, 576, 589, holding Dato(6) to Dato(12).
         ProgC = 511
         p += 1
         PointLocal = New PointF(ProgC, ProgB)
@@ -112,8 +112,13 @@ Partial Public Class clsCreaModelliDev
         PointLocal = New PointF(ProgC, ProgB)
         PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        ' The pitch widens to 14 for the last four cells: 590, 604, 618, 632, holding Dato(12) to
-        ' Dato(15). The 13 and 14 steps must stay in this order to match the boxes on the page.
+        ProgC += 13
+        p += 1
+        PointLocal = New PointF(ProgC, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        ' The pitch widens to 14 for the last four cells: 603, 617, 631, 645, holding Dato(13) to
+        ' Dato(16). The 13 and 14 steps must stay in this order to match the boxes on the page.
         ProgC += 14
         p += 1
         PointLocal = New PointF(ProgC, ProgB)
@@ -135,7 +140,7 @@ Partial Public Class clsCreaModelliDev
         PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
-        ' The first row starts at y 244 and holds Dato(16) to Dato(29). Its second value,
+        ' The first row starts at y 244 and holds Dato(17) to Dato(30). Its first value,
         ' Dato(17), is the one checked at the top. Every row uses the same fourteen x positions:
         ' 49, 74, 113, 151, 221, 258, 298, 377, 449, 524, 586, 645, 694 and 749. A new column must
         ' be added at the same place in all ten rows, and the total moved by the same count.
@@ -198,7 +203,7 @@ Partial Public Class clsCreaModelliDev
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
 
-        ' Rows are 20 apart, so this second row is at y 264 and holds Dato(30) to Dato(43).
+        ' Rows are 20 apart, so this second row is at y 264 and holds Dato(31) to Dato(44).
         ProgB += 20
         p += 1
         PointLocal = New PointF(49, ProgB)
@@ -257,67 +262,7 @@ Partial Public Class clsCreaModelliDev
         PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
-        ' Row 3 is at y 284 and holds Dato(44) to Dato(57).
-        ProgB += 20
-        p += 1
-        PointLocal = New PointF(49, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(74, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(113, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(151, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(221, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(258, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(298, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(377, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(449, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(524, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(586, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(645, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(694, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-        p += 1
-        PointLocal = New PointF(749, ProgB)
-        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
-        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
-
-
-        ' Row 4 is at y 304 and holds Dato(58) to Dato(71).
+        ' Row 3 is at y 284 and holds Dato(45) to Dato(58).
         ProgB += 20
         p += 1
         PointLocal = New PointF(49, ProgB)
@@ -377,7 +322,7 @@ Partial Public Class clsCreaModelliDev
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
 
-        ' Row 5 is at y 324 and holds Dato(72) to Dato(85).
+        ' Row 4 is at y 304 and holds Dato(59) to Dato(72).
         ProgB += 20
         p += 1
         PointLocal = New PointF(49, ProgB)
@@ -437,7 +382,7 @@ Partial Public Class clsCreaModelliDev
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
 
-        ' Row 6 is at y 344 and holds Dato(86) to Dato(99).
+        ' Row 5 is at y 324 and holds Dato(73) to Dato(86).
         ProgB += 20
         p += 1
         PointLocal = New PointF(49, ProgB)
@@ -497,7 +442,7 @@ Partial Public Class clsCreaModelliDev
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
 
-        ' Row 7 is at y 364 and holds Dato(100) to Dato(113).
+        ' Row 6 is at y 344 and holds Dato(87) to Dato(100).
         ProgB += 20
         p += 1
         PointLocal = New PointF(49, ProgB)
@@ -556,7 +501,8 @@ Partial Public Class clsCreaModelliDev
         PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
-        ' Row 8 is at y 384 and holds Dato(114) to Dato(127).
+
+        ' Row 7 is at y 364 and holds Dato(101) to Dato(114).
         ProgB += 20
         p += 1
         PointLocal = New PointF(49, ProgB)
@@ -615,7 +561,7 @@ Partial Public Class clsCreaModelliDev
         PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
-        ' Row 9 is at y 404 and holds Dato(128) to Dato(141).
+        ' Row 8 is at y 384 and holds Dato(115) to Dato(128).
         ProgB += 20
         p += 1
         PointLocal = New PointF(49, ProgB)
@@ -674,7 +620,66 @@ Partial Public Class clsCreaModelliDev
         PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
-        ' Row 10 is the last one, at y 424, and holds Dato(142) to Dato(155). The rows are not
+        ' Row 9 is at y 404 and holds Dato(129) to Dato(142).
+        ProgB += 20
+        p += 1
+        PointLocal = New PointF(49, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(74, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(113, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(151, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(221, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(258, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(298, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(377, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(449, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(524, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(586, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(645, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(694, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+        p += 1
+        PointLocal = New PointF(749, ProgB)
+        PointConvert = ConvertCoordinates(PointLocal, page, 96, 96)
+        MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
+
+        ' Row 10 is the last one, at y 424, and holds Dato(143) to Dato(156). The rows are not
         ' looped, so a missing or extra row block would shift the total's index.
         ProgB += 20
         p += 1
@@ -735,7 +740,7 @@ Partial Public Class clsCreaModelliDev
         MyGraphics.DrawString(Dato(p), drawFont, myBrush, PointConvert)
 
         ' The total sits one row pitch below row 10, at y 444. Its x is 377, the same as the
-        ' eighth column, so it lines up under that column. It reads Dato(156), the highest index
+        ' eighth column, so it lines up under that column. It reads Dato(157), the highest index
         ' used, and p and ProgB stay well inside Int16 range.
         ProgB += 20
         p += 1

@@ -7,21 +7,21 @@ Partial Public Class clsCreaModelliDev
 
     ''' <summary>
     ''' Prints one INTRA-2 bis annex onto the last page of the PDF template and saves it. Dato must
-    ''' hold at least 209 entries, Dato(0) to Dato(208). Dato(0) is never printed. Dato(1) to
-    ''' Dato(15) are the header, Dato(16) to Dato(207) are twelve rows of sixteen fields each, and
-    ''' Dato(208) is the total.
+    ''' hold at least 210 entries, Dato(0) to Dato(209). Dato(0) is never printed. Dato(1) to
+    ''' Dato(16) are the header, Dato(17) to Dato(208) are twelve rows of sixteen fields each, and
+    ''' Dato(209) is the total.
     ''' </summary>
     Public Sub CreaIntra2Allegato2(ByVal Dato() As String)
 
         ' X and Y are Short. The largest value they take is 774, well inside the Short range. X is
-        ' used only for the ten stepped header cells; the invoice rows use literal column
+        ' used only for the eleven stepped header cells; the invoice rows use literal column
         ' positions.
         Dim X As Short, Y As Short
         ' Every error, including an index past the end of Dato or a missing template, jumps to the
         ' handler at the bottom. It either resumes after the failing statement or leaves without
         ' saving.
         On Error GoTo LABEL0
-        ' Dato(17) is the second field of the first invoice row, at x 69. If it is Nothing or
+        ' Dato(17) is the first field of the first invoice row, at x 34. If it is Nothing or
         ' empty, no PDF is opened or saved. A Dato with fewer than 18 entries fails here and goes
         ' to the handler.
         If Dato(17) Is Nothing Then Exit Sub
@@ -81,15 +81,15 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Dato(6) to Dato(15) go in ten cells on the same header line. They start at x 512 and
-        ' step by 11 twice, then by 13. That gives 512, 523, 534, 547, 560, 573, 586, 599, 612 and
-        ' 625.
+        ' Dato(6) to Dato(16) go in eleven cells on the same header line. They start at x 512
+        ' and step by 11 twice, then by 13. That gives 512, 523, 534, 547, 560, 573, 586, 599, 612,
+        ' 625 and 638.
         X = 512
         iDato = iDato + 1
         PointTotali = New PointF(X, Y)
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
-        ' The first two steps are 11 rather than 13. Changing the start value of X moves all ten
+        ' The first two steps are 11 rather than 13. Changing the start value of X moves all eleven
         ' cells together, but the step sizes must stay as they are.
         X = X + 11
         iDato = iDato + 1
@@ -101,7 +101,7 @@ Partial Public Class clsCreaModelliDev
         PointTotali = New PointF(X, Y)
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
-        ' From here on, each step is 13. The last cell, Dato(15), ends at x 625.
+        ' From here on, each step is 13. The last cell, Dato(16), is at x 638.
         X = X + 13
         iDato = iDato + 1
         PointTotali = New PointF(X, Y)
@@ -150,8 +150,8 @@ Partial Public Class clsCreaModelliDev
         Y = 244
         iDato = iDato + 1
         ' Every row uses the same sixteen columns: x 34, 69, 100, 168, 247, 337, 362, 395, 457,
-        ' 493, 563, 646, 677, 715, 741 and 774. Row n reads Dato(16n) to Dato(16n+15), so row 1
-        ' uses Dato(16) to Dato(31). A column moved in one row must be moved in all twelve.
+        ' 493, 563, 646, 677, 715, 741 and 774. Row n reads Dato(16n+1) to Dato(16n+16), so row 1
+        ' uses Dato(17) to Dato(32). A column moved in one row must be moved in all twelve.
         PointTotali = New PointF(34, Y)
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
@@ -216,7 +216,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 2 is at Y 264 and reads Dato(32) to Dato(47).
+        ' Row 2 is at Y 264 and reads Dato(33) to Dato(48).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -283,7 +283,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 3 is at Y 284 and reads Dato(48) to Dato(63).
+        ' Row 3 is at Y 284 and reads Dato(49) to Dato(64).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -350,7 +350,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 4 is at Y 304 and reads Dato(64) to Dato(79).
+        ' Row 4 is at Y 304 and reads Dato(65) to Dato(80).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -417,7 +417,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 5 is at Y 324 and reads Dato(80) to Dato(95).
+        ' Row 5 is at Y 324 and reads Dato(81) to Dato(96).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -484,7 +484,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 6 is at Y 344 and reads Dato(96) to Dato(111).
+        ' Row 6 is at Y 344 and reads Dato(97) to Dato(112).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -551,7 +551,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 7 is at Y 364 and reads Dato(112) to Dato(127).
+        ' Row 7 is at Y 364 and reads Dato(113) to Dato(128).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -618,7 +618,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 8 is at Y 384 and reads Dato(128) to Dato(143).
+        ' Row 8 is at Y 384 and reads Dato(129) to Dato(144).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -685,7 +685,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 9 is at Y 404 and reads Dato(144) to Dato(159).
+        ' Row 9 is at Y 404 and reads Dato(145) to Dato(160).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -752,7 +752,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 10 is at Y 424 and reads Dato(160) to Dato(175).
+        ' Row 10 is at Y 424 and reads Dato(161) to Dato(176).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -819,7 +819,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 11 is at Y 444 and reads Dato(176) to Dato(191).
+        ' Row 11 is at Y 444 and reads Dato(177) to Dato(192).
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(34, Y)
@@ -886,7 +886,7 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' Row 12 is at Y 464 and reads Dato(192) to Dato(207). It is the last row the page holds;
+        ' Row 12 is at Y 464 and reads Dato(193) to Dato(208). It is the last row the page holds;
         ' any further entries in Dato are ignored.
         Y = Y + 20
         iDato = iDato + 1
@@ -954,8 +954,8 @@ Partial Public Class clsCreaModelliDev
         renderingPoint = basCostanti.ConvertCoordinates(PointTotali, page, 96, 96)
         graph.DrawString(Dato(iDato), font, brush, renderingPoint)
 
-        ' The total line sits 20 below row 12, at Y 484, and prints only Dato(208). It uses x 168,
-        ' which lines it up under the fourth column of the rows, where Dato(19) appears in row 1.
+        ' The total line sits 20 below row 12, at Y 484, and prints only Dato(209). It uses x 168,
+        ' which lines it up under the fourth column of the rows, where Dato(20) appears in row 1.
         Y = Y + 20
         iDato = iDato + 1
         PointTotali = New PointF(168, Y)
