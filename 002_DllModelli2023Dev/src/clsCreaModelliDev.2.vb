@@ -422,7 +422,7 @@ Partial Public Class clsCreaModelliDev
                             ' the section, not a per-page sum. Incremento goes back to 1, so the
                             ' next row lands in slot 17 of a fresh page.
                             If Incremento = 9 Then
-                                If Rs.RecordCount > Incremento Then
+                                If Rs.RecordCount > Rs.AbsolutePosition Then
                                     ValEleIntra1Allegato2(152) = ""
                                 Else
                                     ValEleIntra1Allegato2(152) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
@@ -540,7 +540,7 @@ Partial Public Class clsCreaModelliDev
 
 
                             If Incremento = 9 Then
-                                If Rs.RecordCount > Incremento Then
+                                If Rs.RecordCount > Rs.AbsolutePosition Then
                                     ValEleIntra1Allegato3(126) = ""
                                 Else
                                     ValEleIntra1Allegato3(126) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
@@ -667,7 +667,7 @@ Partial Public Class clsCreaModelliDev
                             TotaleImporto = TotaleImporto + Rs.Fields("C04AMMONTAREEURO").Value
 
                             If Incremento = 9 Then
-                                If Rs.RecordCount > Incremento Then
+                                If Rs.RecordCount > Rs.AbsolutePosition Then
                                     ValEleIntra1Allegato4(107) = ""
                                 Else
                                     ValEleIntra1Allegato4(107) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
@@ -778,7 +778,7 @@ Partial Public Class clsCreaModelliDev
                             TotaleImporto = TotaleImporto + Rs.Fields("C08AMMONTAREEURO").Value
 
                             If Incremento = 10 Then
-                                If Rs.RecordCount > Incremento Then
+                                If Rs.RecordCount > Rs.AbsolutePosition Then
                                     ValEleIntra1Allegato5(157) = ""
                                 Else
                                     ValEleIntra1Allegato5(157) = FormatNumber(TotaleImporto, 0)
@@ -980,7 +980,7 @@ Partial Public Class clsCreaModelliDev
 
                             TotaleImporto = TotaleImporto + Rs.Fields("C04AMMONTAREEURO").Value
                             If Incremento = 10 Then
-                                If Rs.RecordCount > Incremento Then
+                                If Rs.RecordCount > Rs.AbsolutePosition Then
                                     ValEleIntra2Allegato1(209) = ""
                                 Else
                                     ValEleIntra2Allegato1(209) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
@@ -1093,7 +1093,7 @@ Partial Public Class clsCreaModelliDev
                             End If
 
                             If Incremento = 8 Then
-                                If Rs.RecordCount > Incremento Then
+                                If Rs.RecordCount > Rs.AbsolutePosition Then
                                     ValEleIntra2Allegato2(114) = ""
                                 Else
                                     ValEleIntra2Allegato2(114) = FormattaADestra(FormatNumber(TotaleImporto, 0), 13)
@@ -1213,7 +1213,7 @@ Partial Public Class clsCreaModelliDev
 
                             If Incremento = 8 Then
 
-                                If Rs.RecordCount > Incremento Then
+                                If Rs.RecordCount > Rs.AbsolutePosition Then
                                     ' Same paging rule as the other sections: the total cell is
                                     ' blanked or filled and then the page is built. Here the total
                                     ' goes in cell 105.
@@ -1324,7 +1324,7 @@ Partial Public Class clsCreaModelliDev
                             TotaleImporto = TotaleImporto + Rs.Fields("C08AMMONTAREEURO").Value
 
                             If Incremento = 10 Then
-                                If Rs.RecordCount > Incremento Then
+                                If Rs.RecordCount > Rs.AbsolutePosition Then
                                     ValEleIntra2Allegato5(242) = ""
                                 Else
                                     ValEleIntra2Allegato5(242) = FormatNumber(TotaleImporto, 0)

@@ -95,6 +95,13 @@ Namespace ADODB
             End Get
         End Property
 
+        ''' <summary>The current row's position, from 1.</summary>
+        Public ReadOnly Property AbsolutePosition As Integer
+            Get
+                Return Pos + 1
+            End Get
+        End Property
+
         ''' <summary>-1 on a forward-only server cursor, as ADO gives; the row count otherwise.</summary>
         Public ReadOnly Property RecordCount As Integer
             Get

@@ -98,9 +98,9 @@ Public Class StampaTests
         TestDb.Nuovo()
         Dim id = Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Alfa Spa", "Nome", "", "PartitaIVA", "01234567890",
                           "Persona", False, "DelegatoPartitaIVA", "", "DelegatoRagioneSociale", "", "TIPO", "C", "ANNO", "23", "PERIODICITA", "M",
-                          "PERIODO", "03", "CONTENUTOELENCHI", "0", "CASIPARTICOLARI", "0", "NRIGHE1", 11, "NRIGHE2", 0, "NRIGHE3", 0, "NRIGHE4", 0,
-                          "NRIGHE5", 0, "AMMONTARERIGHE1", 11066, "AMMONTARERIGHE2", 0, "AMMONTARERIGHE3", 0, "AMMONTARERIGHE4", 0, "NRIFERIMENTO", 0)
-        For i = 1 To 11
+                          "PERIODO", "03", "CONTENUTOELENCHI", "0", "CASIPARTICOLARI", "0", "NRIGHE1", 18, "NRIGHE2", 0, "NRIGHE3", 0, "NRIGHE4", 0,
+                          "NRIGHE5", 0, "AMMONTARERIGHE1", 18171, "AMMONTARERIGHE2", 0, "AMMONTARERIGHE3", 0, "AMMONTARERIGHE4", 0, "NRIFERIMENTO", 0)
+        For i = 1 To 18
             Aggiungi("M_INTRA_1_BIS", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", i, "C02STATO", "DE",
                      "C03CODICEIVA", "IVA" & i, "C04AMMONTAREEURO", 1000 + i, "C05NATURATRANSA", "1", "C06NATURATRANSB", "1", "C07NOMENCLATURA", "84713000",
                      "C08MASSANETTA", 12, "C09UNITASUPPLEMENTARI", 0, "C10VALSTATEURO", 1000 + i, "C11CONCONS", "", "C12MODOTRASP", 3,
@@ -109,12 +109,12 @@ Public Class StampaTests
         Dim cartella = CartellaNuova()
 
         Assert.True(Stampa(ModelliDelProgramma(), id, cartella))
-        ' Every row on a line of its own, the section total (1001 + ... + 1011) alone on the total line of the last page.
+        ' Two full pages: every row on a line of its own, the section total (1001 + ... + 1018) alone on the total line of the last page.
         Dim testo = TestoPdf(Path.Combine(cartella, "mod_intra.pdf"))
-        For i = 1 To 11
+        For i = 1 To 18
             Assert.Matches("(?m)^\s*" & i & "\s+DE\s+IVA" & i & "\s+1\." & (1000 + i).ToString().Substring(1) & "\s", testo)
         Next
-        Assert.Matches("(?m)^\s*11\.066\s*$", testo)
+        Assert.Matches("(?m)^\s*18\.171\s*$", testo)
     End Sub
 
     <Fact>
