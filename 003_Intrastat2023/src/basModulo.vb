@@ -127,6 +127,56 @@ Errore:
         End If
 
     End Sub
+    ''' <summary>
+    ''' Row editors (Ter, Quinquies): when both state and VAT code are filled, shows the name kept in
+    ''' ANA_CLI_FOR and warns about a malformed VAT code.
+    ''' </summary>
+    Public Sub MostraDenominazioneCliFor(sStato As String, sCodiceIVA As String, Denominazione As Control)
+        On Error GoTo Errore
+        Dim Rec As New ADODB.Recordset
+        If Trim(sStato) <> "" And Trim(sCodiceIVA) <> "" Then
+            Rec.Open("SELECT DENOMINAZIONE FROM [ANA_CLI_FOR] WHERE CODICESTATO='" & FmtSQLPar(sStato) & "' AND CODICEIVA='" & FmtSQLPar(sCodiceIVA) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
+            If Not Rec.EOF Then
+                If Not IsDBNull(Rec.Fields("DENOMINAZIONE").Value) Then Denominazione.Text = Rec.Fields("DENOMINAZIONE").Value
+            End If
+            Rec.Close()
+            If ControlloCodiceIVAEuropeo(sStato, sCodiceIVA) = False Then
+                MsgBox("Codice IVA formalmente errato.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
+            End If
+        End If
+        Exit Sub
+Errore:
+        If GestioneERRORE(Err.Number, Err.Description, Denominazione.FindForm().Text & " Denominazione_CLIFOR", False) <> "N" Then Resume Next
+    End Sub
+
+    ''' <summary>
+    ''' Row editors (Ter, Quinquies): asks the online VAT check about the state and VAT code and tells
+    ''' the user its answer.
+    ''' </summary>
+    Public Sub ControllaPartitaIVAInLinea(sStato As String, sCodiceIVA As String, Finestra As Form)
+        Dim ControlloVat As New clsControlloVAT2023.ControlloVat
+        Finestra.Cursor = Cursors.WaitCursor
+        If Trim(sStato) <> "" And Trim(sCodiceIVA) <> "" Then
+            If ControlloVat.ControlloPartitaIVA(sStato, sCodiceIVA) = True Then
+                MsgBox("Codice IVA Corretto.", MsgBoxStyle.Information, "Controllo Partita IVA Europeo")
+            ElseIf Len(ControlloVat.RestituisciErrorePIVA) = 0 Then
+                MsgBox("Codice IVA errato.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
+            Else
+                Finestra.Cursor = Cursors.Default
+                MsgBox(ControlloVat.RestituisciErrorePIVA, MsgBoxStyle.Critical, "Controllo Partita IVA Europeo")
+            End If
+        Else
+            MsgBox("Dati insufficienti per fare il controllo del codice iva.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
+        End If
+        Finestra.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>A numeric field of a row editor: "0" when blank, as AggiungiRiga converts it.</summary>
+    Public Function NumeroOZero(ByVal Testo As String) As String
+        If Trim(Testo) = "" Then Return "0"
+        Return Trim(Testo)
+    End Function
+
     Public Function CreaCodiceAzienda() As String
         On Error GoTo Errore
         Dim Rs As ADODB.Recordset = New ADODB.Recordset, Ind As Integer = 1

@@ -65,12 +65,12 @@ Public Class frmINTRA1Quinquies
     Private Sub Salva()
         Dato(1) = "1"
         Dato(2) = txtDato2.Text
-        Dato(3) = Numero(txtDato3.Text)
-        Dato(4) = Numero(txtDato4.Text)
-        Dato(5) = Numero(txtDato5.Text)
+        Dato(3) = NumeroOZero(txtDato3.Text)
+        Dato(4) = NumeroOZero(txtDato4.Text)
+        Dato(5) = NumeroOZero(txtDato5.Text)
         Dato(6) = txtDato6.Text
         Dato(7) = txtDato7.Text
-        Dato(8) = Numero(txtDato8.Text)
+        Dato(8) = NumeroOZero(txtDato8.Text)
         Dato(9) = Trim(txtDato9.Text)
         If Dato(9) <> "" And IsDate(dtpDato10.Text) Then
             Dato(10) = Format(CDate(dtpDato10.Text), "dd/MM/yy")
@@ -84,11 +84,6 @@ Public Class frmINTRA1Quinquies
         SalvaCliFor(Dato(6), Dato(7), txtDenominazione.Text)
         Me.DialogResult = DialogResult.OK
     End Sub
-
-    Private Function Numero(ByVal Testo As String) As String
-        If Trim(Testo) = "" Then Return "0"
-        Return Trim(Testo)
-    End Function
 
     Private Sub cmdHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdHelp2.Click, cmdHelp6.Click, cmdHelp7.Click, cmdHelp11.Click, cmdHelp14.Click
         Dim frmRic As New frmRicerca
@@ -150,17 +145,17 @@ Public Class frmINTRA1Quinquies
             Exit Function
         End If
         Rec.Close()
-        If CInt(Numero(txtDato3.Text)) = 0 Then
+        If CInt(NumeroOZero(txtDato3.Text)) = 0 Then
             MsgBox("Campo 'Anno' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato3.Focus()
             Exit Function
         End If
-        If CLng(Numero(txtDato4.Text)) = 0 Then
+        If CLng(NumeroOZero(txtDato4.Text)) = 0 Then
             MsgBox("Campo 'Protocollo' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato4.Focus()
             Exit Function
         End If
-        If CLng(Numero(txtDato5.Text)) = 0 Then
+        If CLng(NumeroOZero(txtDato5.Text)) = 0 Then
             MsgBox("Campo 'Progressivo' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato5.Focus()
             Exit Function
@@ -191,7 +186,7 @@ Public Class frmINTRA1Quinquies
             End If
         End If
 
-        If CDbl(Numero(txtDato8.Text)) = 0 Then
+        If CDbl(NumeroOZero(txtDato8.Text)) = 0 Then
             MsgBox("Campo 'Ammontare delle operazioni in euro' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato8.Focus()
             Exit Function
@@ -240,43 +235,11 @@ Errore:
         GestioneERRORE(Err.Number, Err.Description, Me.Text & " ControllaDati", False)
     End Function
 
-    ''' <summary>
-    ''' When both state and VAT code are filled, shows the name kept in ANA_CLI_FOR and warns about
-    ''' a malformed VAT code.
-    ''' </summary>
     Private Sub Denominazione_CLIFOR() Handles txtDato6.LostFocus, txtDato7.LostFocus
-        On Error GoTo Errore
-        Dim Rec As New ADODB.Recordset
-        If Trim(txtDato6.Text) <> "" And Trim(txtDato7.Text) <> "" Then
-            Rec.Open("SELECT DENOMINAZIONE FROM [ANA_CLI_FOR] WHERE CODICESTATO='" & FmtSQLPar(txtDato6.Text) & "' AND CODICEIVA='" & FmtSQLPar(txtDato7.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
-            If Not Rec.EOF Then
-                If Not IsDBNull(Rec.Fields("DENOMINAZIONE").Value) Then txtDenominazione.Text = Rec.Fields("DENOMINAZIONE").Value
-            End If
-            Rec.Close()
-            If ControlloCodiceIVAEuropeo(txtDato6.Text, txtDato7.Text) = False Then
-                MsgBox("Codice IVA formalmente errato.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            End If
-        End If
-        Exit Sub
-Errore:
-        If GestioneERRORE(Err.Number, Err.Description, Me.Text & " Denominazione_CLIFOR", False) <> "N" Then Resume Next
+        MostraDenominazioneCliFor(txtDato6.Text, txtDato7.Text, txtDenominazione)
     End Sub
 
     Private Sub cmdControlloVAT_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdControlloVAT.Click
-        Dim ControlloVat As New clsControlloVAT2023.ControlloVat
-        Cursor = Cursors.WaitCursor
-        If Trim(txtDato6.Text) <> "" And Trim(txtDato7.Text) <> "" Then
-            If ControlloVat.ControlloPartitaIVA(txtDato6.Text, txtDato7.Text) = True Then
-                MsgBox("Codice IVA Corretto.", MsgBoxStyle.Information, "Controllo Partita IVA Europeo")
-            ElseIf Len(ControlloVat.RestituisciErrorePIVA) = 0 Then
-                MsgBox("Codice IVA errato.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            Else
-                Cursor = Cursors.Default
-                MsgBox(ControlloVat.RestituisciErrorePIVA, MsgBoxStyle.Critical, "Controllo Partita IVA Europeo")
-            End If
-        Else
-            MsgBox("Dati insufficienti per fare il controllo del codice iva.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-        End If
-        Cursor = Cursors.Default
+        ControllaPartitaIVAInLinea(txtDato6.Text, txtDato7.Text, Me)
     End Sub
 End Class

@@ -57,25 +57,20 @@ Public Class frmINTRA1Ter
     ''' </summary>
     Private Sub Salva()
         Dato(1) = "1"
-        Dato(2) = Numero(txtDato2.Text)
-        Dato(3) = Numero(txtDato3.Text)
-        Dato(4) = Numero(txtDato4.Text)
+        Dato(2) = NumeroOZero(txtDato2.Text)
+        Dato(3) = NumeroOZero(txtDato3.Text)
+        Dato(4) = NumeroOZero(txtDato4.Text)
         Dato(5) = txtDato5.Text
         Dato(6) = txtDato6.Text
         Dato(7) = cmbDato7.Text
-        Dato(8) = Numero(txtDato8.Text)
+        Dato(8) = NumeroOZero(txtDato8.Text)
         Dato(9) = txtDato9.Text
         Dato(10) = txtDato10.Text
         Dato(11) = txtDato11.Text
-        Dato(12) = Numero(txtDato12.Text)
+        Dato(12) = NumeroOZero(txtDato12.Text)
         SalvaCliFor(Dato(5), Dato(6), txtDenominazione.Text)
         Me.DialogResult = DialogResult.OK
     End Sub
-
-    Private Function Numero(ByVal Testo As String) As String
-        If Trim(Testo) = "" Then Return "0"
-        Return Trim(Testo)
-    End Function
 
     Private Sub cmdHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdHelp5.Click, cmdHelp6.Click, cmdHelp9.Click, cmdHelp10.Click, cmdHelp11.Click
         Dim frmRic As New frmRicerca
@@ -122,22 +117,22 @@ Public Class frmINTRA1Ter
         ControllaDati = False
 
         ' The reference period is either a month or a quarter, never both.
-        If (CInt(Numero(txtDato2.Text)) = 0) = (CInt(Numero(txtDato3.Text)) = 0) Then
+        If (CInt(NumeroOZero(txtDato2.Text)) = 0) = (CInt(NumeroOZero(txtDato3.Text)) = 0) Then
             MsgBox("Indicare il mese oppure il trimestre del periodo di riferimento.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato2.Focus()
             Exit Function
         End If
-        If CInt(Numero(txtDato2.Text)) > 12 Then
+        If CInt(NumeroOZero(txtDato2.Text)) > 12 Then
             MsgBox("Campo 'Mese' non valido.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato2.Focus()
             Exit Function
         End If
-        If CInt(Numero(txtDato3.Text)) > 4 Then
+        If CInt(NumeroOZero(txtDato3.Text)) > 4 Then
             MsgBox("Campo 'Trimestre' non valido.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato3.Focus()
             Exit Function
         End If
-        If CInt(Numero(txtDato4.Text)) = 0 Then
+        If CInt(NumeroOZero(txtDato4.Text)) = 0 Then
             MsgBox("Campo 'Anno' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato4.Focus()
             Exit Function
@@ -173,7 +168,7 @@ Public Class frmINTRA1Ter
             cmbDato7.Focus()
             Exit Function
         End If
-        If CDbl(Numero(txtDato8.Text)) = 0 Then
+        If CDbl(NumeroOZero(txtDato8.Text)) = 0 Then
             MsgBox("Campo 'Ammontare delle operazioni in euro' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato8.Focus()
             Exit Function
@@ -218,43 +213,11 @@ Errore:
         GestioneERRORE(Err.Number, Err.Description, Me.Text & " ControllaDati", False)
     End Function
 
-    ''' <summary>
-    ''' When both state and VAT code are filled, shows the name kept in ANA_CLI_FOR and warns about
-    ''' a malformed VAT code.
-    ''' </summary>
     Private Sub Denominazione_CLIFOR() Handles txtDato5.LostFocus, txtDato6.LostFocus
-        On Error GoTo Errore
-        Dim Rec As New ADODB.Recordset
-        If Trim(txtDato5.Text) <> "" And Trim(txtDato6.Text) <> "" Then
-            Rec.Open("SELECT DENOMINAZIONE FROM [ANA_CLI_FOR] WHERE CODICESTATO='" & FmtSQLPar(txtDato5.Text) & "' AND CODICEIVA='" & FmtSQLPar(txtDato6.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
-            If Not Rec.EOF Then
-                If Not IsDBNull(Rec.Fields("DENOMINAZIONE").Value) Then txtDenominazione.Text = Rec.Fields("DENOMINAZIONE").Value
-            End If
-            Rec.Close()
-            If ControlloCodiceIVAEuropeo(txtDato5.Text, txtDato6.Text) = False Then
-                MsgBox("Codice IVA formalmente errato.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            End If
-        End If
-        Exit Sub
-Errore:
-        If GestioneERRORE(Err.Number, Err.Description, Me.Text & " Denominazione_CLIFOR", False) <> "N" Then Resume Next
+        MostraDenominazioneCliFor(txtDato5.Text, txtDato6.Text, txtDenominazione)
     End Sub
 
     Private Sub cmdControlloVAT_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdControlloVAT.Click
-        Dim ControlloVat As New clsControlloVAT2023.ControlloVat
-        Cursor = Cursors.WaitCursor
-        If Trim(txtDato5.Text) <> "" And Trim(txtDato6.Text) <> "" Then
-            If ControlloVat.ControlloPartitaIVA(txtDato5.Text, txtDato6.Text) = True Then
-                MsgBox("Codice IVA Corretto.", MsgBoxStyle.Information, "Controllo Partita IVA Europeo")
-            ElseIf Len(ControlloVat.RestituisciErrorePIVA) = 0 Then
-                MsgBox("Codice IVA errato.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            Else
-                Cursor = Cursors.Default
-                MsgBox(ControlloVat.RestituisciErrorePIVA, MsgBoxStyle.Critical, "Controllo Partita IVA Europeo")
-            End If
-        Else
-            MsgBox("Dati insufficienti per fare il controllo del codice iva.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-        End If
-        Cursor = Cursors.Default
+        ControllaPartitaIVAInLinea(txtDato5.Text, txtDato6.Text, Me)
     End Sub
 End Class

@@ -74,13 +74,13 @@ Public Class frmINTRA2Quinquies
     Private Sub Salva()
         Dato(1) = "1"
         Dato(2) = txtDato2.Text
-        Dato(3) = Numero(txtDato3.Text)
-        Dato(4) = Numero(txtDato4.Text)
-        Dato(5) = Numero(txtDato5.Text)
+        Dato(3) = NumeroOZero(txtDato3.Text)
+        Dato(4) = NumeroOZero(txtDato4.Text)
+        Dato(5) = NumeroOZero(txtDato5.Text)
         Dato(6) = txtDato6.Text
         Dato(7) = txtDato7.Text
-        Dato(8) = Numero(txtDato8.Text)
-        Dato(9) = IIf(txtDato9.Enabled, Numero(txtDato9.Text), "0")
+        Dato(8) = NumeroOZero(txtDato8.Text)
+        Dato(9) = IIf(txtDato9.Enabled, NumeroOZero(txtDato9.Text), "0")
         Dato(10) = Trim(txtDato10.Text)
         If Dato(10) <> "" And IsDate(dtpDato11.Text) Then
             Dato(11) = Format(CDate(dtpDato11.Text), "dd/MM/yy")
@@ -94,11 +94,6 @@ Public Class frmINTRA2Quinquies
         SalvaCliFor(Dato(6), Dato(7), txtDenominazione.Text)
         Me.DialogResult = DialogResult.OK
     End Sub
-
-    Private Function Numero(ByVal Testo As String) As String
-        If Trim(Testo) = "" Then Return "0"
-        Return Trim(Testo)
-    End Function
 
     Private Sub cmdHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdHelp2.Click, cmdHelp6.Click, cmdHelp7.Click, cmdHelp12.Click, cmdHelp15.Click
         Dim frmRic As New frmRicerca
@@ -160,17 +155,17 @@ Public Class frmINTRA2Quinquies
             Exit Function
         End If
         Rec.Close()
-        If CInt(Numero(txtDato3.Text)) = 0 Then
+        If CInt(NumeroOZero(txtDato3.Text)) = 0 Then
             MsgBox("Campo 'Anno' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato3.Focus()
             Exit Function
         End If
-        If CLng(Numero(txtDato4.Text)) = 0 Then
+        If CLng(NumeroOZero(txtDato4.Text)) = 0 Then
             MsgBox("Campo 'Protocollo' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato4.Focus()
             Exit Function
         End If
-        If CLng(Numero(txtDato5.Text)) = 0 Then
+        If CLng(NumeroOZero(txtDato5.Text)) = 0 Then
             MsgBox("Campo 'Progressivo' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato5.Focus()
             Exit Function
@@ -201,12 +196,12 @@ Public Class frmINTRA2Quinquies
             End If
         End If
 
-        If CDbl(Numero(txtDato8.Text)) = 0 Then
+        If CDbl(NumeroOZero(txtDato8.Text)) = 0 Then
             MsgBox("Campo 'Ammontare delle operazioni in euro' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato8.Focus()
             Exit Function
         End If
-        If txtDato9.Enabled And CDbl(Numero(txtDato9.Text)) = 0 Then
+        If txtDato9.Enabled And CDbl(NumeroOZero(txtDato9.Text)) = 0 Then
             MsgBox("Campo 'Ammontare delle operazioni in valuta' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
             txtDato9.Focus()
             Exit Function
@@ -255,43 +250,11 @@ Errore:
         GestioneERRORE(Err.Number, Err.Description, Me.Text & " ControllaDati", False)
     End Function
 
-    ''' <summary>
-    ''' When both state and VAT code are filled, shows the name kept in ANA_CLI_FOR and warns about
-    ''' a malformed VAT code.
-    ''' </summary>
     Private Sub Denominazione_CLIFOR() Handles txtDato6.LostFocus, txtDato7.LostFocus
-        On Error GoTo Errore
-        Dim Rec As New ADODB.Recordset
-        If Trim(txtDato6.Text) <> "" And Trim(txtDato7.Text) <> "" Then
-            Rec.Open("SELECT DENOMINAZIONE FROM [ANA_CLI_FOR] WHERE CODICESTATO='" & FmtSQLPar(txtDato6.Text) & "' AND CODICEIVA='" & FmtSQLPar(txtDato7.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
-            If Not Rec.EOF Then
-                If Not IsDBNull(Rec.Fields("DENOMINAZIONE").Value) Then txtDenominazione.Text = Rec.Fields("DENOMINAZIONE").Value
-            End If
-            Rec.Close()
-            If ControlloCodiceIVAEuropeo(txtDato6.Text, txtDato7.Text) = False Then
-                MsgBox("Codice IVA formalmente errato.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            End If
-        End If
-        Exit Sub
-Errore:
-        If GestioneERRORE(Err.Number, Err.Description, Me.Text & " Denominazione_CLIFOR", False) <> "N" Then Resume Next
+        MostraDenominazioneCliFor(txtDato6.Text, txtDato7.Text, txtDenominazione)
     End Sub
 
     Private Sub cmdControlloVAT_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdControlloVAT.Click
-        Dim ControlloVat As New clsControlloVAT2023.ControlloVat
-        Cursor = Cursors.WaitCursor
-        If Trim(txtDato6.Text) <> "" And Trim(txtDato7.Text) <> "" Then
-            If ControlloVat.ControlloPartitaIVA(txtDato6.Text, txtDato7.Text) = True Then
-                MsgBox("Codice IVA Corretto.", MsgBoxStyle.Information, "Controllo Partita IVA Europeo")
-            ElseIf Len(ControlloVat.RestituisciErrorePIVA) = 0 Then
-                MsgBox("Codice IVA errato.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            Else
-                Cursor = Cursors.Default
-                MsgBox(ControlloVat.RestituisciErrorePIVA, MsgBoxStyle.Critical, "Controllo Partita IVA Europeo")
-            End If
-        Else
-            MsgBox("Dati insufficienti per fare il controllo del codice iva.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-        End If
-        Cursor = Cursors.Default
+        ControllaPartitaIVAInLinea(txtDato6.Text, txtDato7.Text, Me)
     End Sub
 End Class
