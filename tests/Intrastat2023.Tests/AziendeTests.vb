@@ -17,17 +17,6 @@ Public Class AziendeTests
         basModulo.Base.Execute("INSERT INTO M_INTRA_FRONTESPIZIO (CodiceAna, PartitaIVA, TIPO, ANNO, PERIODICITA, PERIODO, DelegatoPartitaIVA, CodiceUA) VALUES ('1', '01234567890', 'C', '23', 'M', '03', '09876543210', 'AB12')")
     End Sub
 
-    Private Shared Function Leggi(sql As String) As List(Of Object())
-        Dim rs As New ADODB.Recordset, righe As New List(Of Object())
-        rs.Open(sql, basModulo.Base, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockReadOnly)
-        Do Until rs.EOF
-            righe.Add(Enumerable.Range(0, rs.Fields.Count).Select(Function(i) rs.Fields(i).Value).ToArray())
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Return righe
-    End Function
-
     ''' <summary>The company list as shown; its first row (Alfa Srl) is the selected one.</summary>
     Private Shared Function Elenco() As frmInputAzienda
         Dim f = MyProject.Forms.frmInputAzienda
@@ -89,12 +78,12 @@ Public Class AziendeTests
                     Dim lista = Elenco()
                     Finestre.Rispondi(DialogResult.No)
                     lista.cmdEliminaAzienda.PerformClick()
-                    Assert.Equal(2, Leggi("SELECT CodiceAna FROM Anagrafiche").Count)
+                    Assert.Equal(2, TestDb.Righe("SELECT CodiceAna FROM Anagrafiche").Count)
                     lista.cmdEliminaAzienda.PerformClick()
                     Assert.StartsWith("Attenzione! Eliminando l'azienda Alfa Srl", Finestre.Messaggi.Last())
-                    Assert.Equal("2", Leggi("SELECT CodiceAna FROM Anagrafiche").Single()(0))
-                    Assert.Empty(Leggi("SELECT ID FROM M_INTRA_FRONTESPIZIO"))
-                    Assert.Equal("2", Leggi("SELECT CodiceAna FROM M_INTRA_1_BIS").Single()(0))
+                    Assert.Equal("2", TestDb.Righe("SELECT CodiceAna FROM Anagrafiche").Single()(0))
+                    Assert.Empty(TestDb.Righe("SELECT ID FROM M_INTRA_FRONTESPIZIO"))
+                    Assert.Equal("2", TestDb.Righe("SELECT CodiceAna FROM M_INTRA_1_BIS").Single()(0))
                     Assert.Equal(1, lista.GridViewAziende.RowCount)
                 Finally
                     Chiudi()
@@ -121,7 +110,7 @@ Public Class AziendeTests
                     f.cmdIntra1.PerformClick()
                     Assert.Empty(Finestre.Messaggi)
                     Assert.Equal(New Object() {"Bianchi", "Luca", "22222222222", True, "ZENT", "071100", "001"},
-                                 Leggi("SELECT RagioneSociale, Nome, PartitaIVA, Persona, CodiceUA, SezioneDoganale, ProgressivoSede FROM Anagrafiche WHERE CodiceAna='" & basModulo.CodAnaAzienda & "'").Single())
+                                 TestDb.Righe("SELECT RagioneSociale, Nome, PartitaIVA, Persona, CodiceUA, SezioneDoganale, ProgressivoSede FROM Anagrafiche WHERE CodiceAna='" & basModulo.CodAnaAzienda & "'").Single())
                     Dim m = MyProject.Forms.frmModello
                     Assert.True(m.Visible)
                     Assert.Equal("Modello INTRA-1 Anno 2023", m.Text)
@@ -147,7 +136,7 @@ Public Class AziendeTests
                     f.txtProgressivoSede.Text = "000"
                     f.cmdIntra1.PerformClick()
                     Assert.Equal({"Campo nome obbligatorio."}, Finestre.Messaggi)
-                    Assert.Equal(2, Leggi("SELECT CodiceAna FROM Anagrafiche").Count)
+                    Assert.Equal(2, TestDb.Righe("SELECT CodiceAna FROM Anagrafiche").Count)
                     Assert.True(f.Visible)
                 Finally
                     Chiudi()
@@ -183,7 +172,7 @@ Public Class AziendeTests
                     Azienda().cmdAggiornaDatiAna.PerformClick()
                     Assert.Equal({"Dati anagrafici aggiornati."}, Finestre.Messaggi)
                     Assert.Equal(New Object() {"A", "Alfa Srl", "09876543210", "AB12", "071100", "002"},
-                                 Leggi("SELECT TIPO, RagioneSociale, DelegatoPartitaIVA, CodiceUA, SezioneDoganale, ProgressivoSede FROM M_INTRA_FRONTESPIZIO WHERE TIPO='A'").Single())
+                                 TestDb.Righe("SELECT TIPO, RagioneSociale, DelegatoPartitaIVA, CodiceUA, SezioneDoganale, ProgressivoSede FROM M_INTRA_FRONTESPIZIO WHERE TIPO='A'").Single())
                 Finally
                     Chiudi()
                 End Try
@@ -207,7 +196,7 @@ Public Class AziendeTests
                     Assert.True(richiama)
                     Dim m = MyProject.Forms.frmModello
                     Assert.True(m.Visible)
-                    Assert.Equal(CStr(Leggi("SELECT ID FROM M_INTRA_FRONTESPIZIO").Single()(0)), m.lblID.Text)
+                    Assert.Equal(CStr(TestDb.Righe("SELECT ID FROM M_INTRA_FRONTESPIZIO").Single()(0)), m.lblID.Text)
                 Finally
                     Chiudi()
                 End Try

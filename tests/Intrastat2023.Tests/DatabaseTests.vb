@@ -4,17 +4,6 @@
 ''' </summary>
 Public Class DatabaseTests
 
-    Private Function Leggi(sql As String) As List(Of Object())
-        Dim rs As New ADODB.Recordset, righe As New List(Of Object())
-        rs.Open(sql, basModulo.Base, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockReadOnly)
-        Do Until rs.EOF
-            righe.Add(Enumerable.Range(0, rs.Fields.Count).Select(Function(i) rs.Fields(i).Value).ToArray())
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Return righe
-    End Function
-
     Private Sub Salva(ragioneSociale As String, codiceUA As String, sezione As String, progressivo As String)
         Finestre.Esegui(Sub() basModulo.SalvaAnagraficha(ragioneSociale, "", "IT", "01234567890", False, "", "IT", "", codiceUA, sezione, progressivo))
         Assert.Empty(Finestre.Messaggi)
@@ -27,7 +16,7 @@ Public Class DatabaseTests
         Salva("Alfa Srl", "", "", "")
         Assert.Equal("0", basModulo.CodAnaAzienda)
         Salva("Alfa Spa", "", "", "")
-        Dim righe = Leggi("SELECT CodiceAna, RagioneSociale, Persona FROM Anagrafiche")
+        Dim righe = TestDb.Righe("SELECT CodiceAna, RagioneSociale, Persona FROM Anagrafiche")
         Assert.Equal(New Object() {"0", "Alfa Spa", False}, righe.Single())
     End Sub
 
@@ -49,7 +38,7 @@ Public Class DatabaseTests
         Salva("Beta Srl", "ZENT", "222222", "002")
         basModulo.CodAnaAzienda = ""
         Salva("Gamma Srl", "0000", "333333", "003")
-        Dim righe = Leggi("SELECT RagioneSociale, SezioneDoganale, ProgressivoSede FROM Anagrafiche ORDER BY CodiceAna")
+        Dim righe = TestDb.Righe("SELECT RagioneSociale, SezioneDoganale, ProgressivoSede FROM Anagrafiche ORDER BY CodiceAna")
         Assert.Equal(New Object() {"Alfa Srl", "222222", "002"}, righe(0))
         Assert.Equal(New Object() {"Beta Srl", "222222", "002"}, righe(1))
         Assert.Equal(New Object() {"Gamma Srl", "333333", "003"}, righe(2))
@@ -78,8 +67,8 @@ Public Class DatabaseTests
         basModulo.Base.Execute("INSERT INTO NATURA_TRANS_A (CODICE, DESCRIZIONE) VALUES ('1', 'Testo vecchio')")
         Converti("")
         Dim v = Global.Intrastat2023.My.Application.Info.Version
-        Assert.Equal(New Object() {Format(v.Major, "000"), Format(v.Minor, "000"), Format(v.Revision, "000")}, Leggi("SELECT Major, Minor, Revision FROM Release").Single())
-        Dim natura = Leggi("SELECT CODICE, DESCRIZIONE FROM NATURA_TRANS_A ORDER BY CODICE")
+        Assert.Equal(New Object() {Format(v.Major, "000"), Format(v.Minor, "000"), Format(v.Revision, "000")}, TestDb.Righe("SELECT Major, Minor, Revision FROM Release").Single())
+        Dim natura = TestDb.Righe("SELECT CODICE, DESCRIZIONE FROM NATURA_TRANS_A ORDER BY CODICE")
         Assert.Equal(16, natura.Count)
         Assert.StartsWith("Transazioni che comportano un effettivo trasferimento", CStr(natura(0)(1)))
     End Sub
@@ -89,7 +78,7 @@ Public Class DatabaseTests
         TestDb.Nuovo()
         basModulo.Base.Execute("INSERT INTO NATURA_TRANS_A (CODICE, DESCRIZIONE) VALUES ('2', 'Testo vecchio')")
         Converti("")
-        Assert.Equal(New Object() {"2", "Testo vecchio"}, Leggi("SELECT CODICE, DESCRIZIONE FROM NATURA_TRANS_A").Single())
+        Assert.Equal(New Object() {"2", "Testo vecchio"}, TestDb.Righe("SELECT CODICE, DESCRIZIONE FROM NATURA_TRANS_A").Single())
     End Sub
 
     <Fact>
@@ -102,7 +91,7 @@ Public Class DatabaseTests
         TestDb.Nuovo()
         Converti(percorso2022)
         Converti(percorso2022)
-        Assert.Equal(New Object() {"7", "Vecchia Srl", True, "ZENT"}, Leggi("SELECT CodiceAna, RagioneSociale, Persona, CodiceUA FROM Anagrafiche").Single())
+        Assert.Equal(New Object() {"7", "Vecchia Srl", True, "ZENT"}, TestDb.Righe("SELECT CodiceAna, RagioneSociale, Persona, CodiceUA FROM Anagrafiche").Single())
     End Sub
 
 End Class

@@ -6,17 +6,6 @@ Imports Intrastat2023.My
 
 Public Class ImportaFileTests
 
-    Private Shared Function Leggi(sql As String) As List(Of String)
-        Dim rs As New ADODB.Recordset, righe As New List(Of String)
-        rs.Open(sql, basModulo.Base, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockReadOnly)
-        Do Until rs.EOF
-            righe.Add(String.Join("|", Enumerable.Range(0, rs.Fields.Count).Select(Function(i) Convert.ToString(rs.Fields(i).Value, CultureInfo.InvariantCulture))))
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Return righe
-    End Function
-
     ''' <summary>
     ''' "Importa dichiarazione da File Telematico" on frmInputAzienda, then "Importa" with the file's
     ''' name typed in the open dialog; the import window is closed once the import ends.
@@ -62,18 +51,18 @@ Public Class ImportaFileTests
                 Assert.Equal(1, elenco.GridViewAziende.RowCount)
                 elenco.Close()
             End Sub)
-        Assert.Equal({"09876543210|ZENT|071100|001"}, Leggi("SELECT PartitaIVA, CodiceUA, SezioneDoganale, ProgressivoSede FROM Anagrafiche"))
+        Assert.Equal({"09876543210|ZENT|071100|001"}, TestDb.RigheTesto("SELECT PartitaIVA, CodiceUA, SezioneDoganale, ProgressivoSede FROM Anagrafiche"))
         Assert.Equal({"C|M|03|1|1000|1|03/15/2023 00:00:00|1", "A|T|01|0|0|0|03/15/2023 00:00:00|1"},
-                     Leggi("SELECT TIPO, PERIODICITA, PERIODO, NRIGHE1, AMMONTARERIGHE1, NRIGHE5, DataFile, NFile FROM M_INTRA_FRONTESPIZIO ORDER BY ID"))
+                     TestDb.RigheTesto("SELECT TIPO, PERIODICITA, PERIODO, NRIGHE1, AMMONTARERIGHE1, NRIGHE5, DataFile, NFile FROM M_INTRA_FRONTESPIZIO ORDER BY ID"))
         Assert.Equal({"DE|123456789|1000|84713000|10|1000|E|3|DE|MI|1|IT"},
-                     Leggi("SELECT C02STATO, C03CODICEIVA, C04AMMONTAREEURO, C07NOMENCLATURA, C08MASSANETTA, C10VALSTATEURO, C11CONCONS, C12MODOTRASP, C13PAESEDEST, C14PROVORIG, C06NATURATRANSB, C15PAESEORIG FROM M_INTRA_1_BIS"))
+                     TestDb.RigheTesto("SELECT C02STATO, C03CODICEIVA, C04AMMONTAREEURO, C07NOMENCLATURA, C08MASSANETTA, C10VALSTATEURO, C11CONCONS, C12MODOTRASP, C13PAESEDEST, C14PROVORIG, C06NATURATRANSB, C15PAESEORIG FROM M_INTRA_1_BIS"))
         ' Type 5 goes to the Sexsies rows with the editor's text of operation type 3.
-        Dim sexsies = Leggi("SELECT C02STATO, C03CODICEIVA, C05STATO, C06CODICEIVA, C04TIPOOPERAZIONE FROM M_INTRA_1_SEXSIES").Single()
+        Dim sexsies = TestDb.RigheTesto("SELECT C02STATO, C03CODICEIVA, C05STATO, C06CODICEIVA, C04TIPOOPERAZIONE FROM M_INTRA_1_SEXSIES").Single()
         Assert.StartsWith("FR|FR123456789|DE|DE987654321|3 - Cancellazione", sexsies)
         Assert.EndsWith("colonne 5 e 6 del modello INTRA-1 Sexsies)", sexsies)
         ' A quarterly Ter row keeps its amounts, nature and nomenclature.
         Assert.Equal({"01|0|4|22|SE|SE12345678|-|500|4800|1|84713000|0"},
-                     Leggi("SELECT PERIODO, C02MESE, C03TRIMESTRE, C04ANNO, C05STATO, C06CODICEIVA, C07SEGNO, C08AMMONTAREEURO, C09AMMONTAREVALUTA, C10NATURATRANS, C11NOMENCLATURA, C12VALSTATEURO FROM M_INTRA_2_TER"))
+                     TestDb.RigheTesto("SELECT PERIODO, C02MESE, C03TRIMESTRE, C04ANNO, C05STATO, C06CODICEIVA, C07SEGNO, C08AMMONTAREEURO, C09AMMONTAREVALUTA, C10NATURATRANS, C11NOMENCLATURA, C12VALSTATEURO FROM M_INTRA_2_TER"))
     End Sub
 
     <Fact>
@@ -85,7 +74,7 @@ Public Class ImportaFileTests
                 Assert.Equal({"Il file non ha le specifiche scambi.cee o non è un flusso di tipo Intrastat"}, Finestre.Messaggi)
                 MyProject.Forms.frmInputAzienda.Close()
             End Sub)
-        Assert.Empty(Leggi("SELECT * FROM M_INTRA_FRONTESPIZIO"))
+        Assert.Empty(TestDb.RigheTesto("SELECT * FROM M_INTRA_FRONTESPIZIO"))
     End Sub
 
 End Class

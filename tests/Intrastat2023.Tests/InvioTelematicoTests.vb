@@ -9,21 +9,8 @@ Imports ADODB
 ''' </summary>
 Public Class InvioTelematicoTests
 
-    ''' <summary>Adds one row to the table, setting the named fields; returns its ID.</summary>
-    Private Function Aggiungi(tabella As String, ParamArray campi() As Object) As Object
-        Dim rs As New Recordset
-        rs.Open("SELECT * FROM " & tabella & " WHERE ID=0", basModulo.Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
-        rs.AddNew()
-        For i = 0 To campi.Length - 1 Step 2
-            rs.Fields(CStr(campi(i))).Value = campi(i + 1)
-        Next
-        rs.Update()
-        Aggiungi = rs.Fields("ID").Value
-        rs.Close()
-    End Function
-
     Private Function Frontespizio(tipo As String, ParamArray campi() As Object) As Object
-        Return Aggiungi("M_INTRA_FRONTESPIZIO", {"CodiceAna", "1", "RagioneSociale", "Alfa Srl", "PartitaIVA", "01234567890", "DelegatoPartitaIVA", "",
+        Return TestDb.Aggiungi("M_INTRA_FRONTESPIZIO", {"CodiceAna", "1", "RagioneSociale", "Alfa Srl", "PartitaIVA", "01234567890", "DelegatoPartitaIVA", "",
                         "CodiceUA", "ABCD", "TIPO", tipo, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "CONTENUTOELENCHI", "0",
                         "CASIPARTICOLARI", "0", "NRIGHE1", 1, "NRIGHE2", 0, "NRIGHE3", 0, "NRIGHE4", 0, "NRIGHE5", 0, "AMMONTARERIGHE1", 0,
                         "AMMONTARERIGHE2", 0, "AMMONTARERIGHE3", 0, "AMMONTARERIGHE4", 0, "NRIFERIMENTO", 0}.Concat(campi).ToArray())
@@ -46,13 +33,13 @@ Public Class InvioTelematicoTests
         Dim inviato = Frontespizio("C", "NRIFERIMENTO", 41, "DataFile", #3/15/2023#, "NFile", 1)
         Dim intra1 = Frontespizio("C", "NRIGHE3", 1, "AMMONTARERIGHE1", 1500, "AMMONTARERIGHE2", -1234, "AMMONTARERIGHE3", 250)
         Dim intra2 = Frontespizio("A", "AMMONTARERIGHE1", 800)
-        Aggiungi("M_INTRA_1_BIS", "ID", intra1, "C01PROGRESSIVO", 1, "C02STATO", "DE", "C03CODICEIVA", "123456789", "C04AMMONTAREEURO", 1500,
+        TestDb.Aggiungi("M_INTRA_1_BIS", "ID", intra1, "C01PROGRESSIVO", 1, "C02STATO", "DE", "C03CODICEIVA", "123456789", "C04AMMONTAREEURO", 1500,
                  "C05NATURATRANSA", "1", "C06NATURATRANSB", "1", "C07NOMENCLATURA", "12345678", "C08MASSANETTA", 10, "C09UNITASUPPLEMENTARI", 0,
                  "C10VALSTATEURO", 1500, "C11CONCONS", "E", "C12MODOTRASP", 3, "C13PAESEDEST", "DE", "C14PROVORIG", "MI", "C15PAESEORIG", "IT")
-        Aggiungi("M_INTRA_1_QUATER", "ID", intra1, "C01PROGRESSIVO", 1, "C02STATO", "FR", "C03CODICEIVA", "987654321", "C04AMMONTAREEURO", 250,
+        TestDb.Aggiungi("M_INTRA_1_QUATER", "ID", intra1, "C01PROGRESSIVO", 1, "C02STATO", "FR", "C03CODICEIVA", "987654321", "C04AMMONTAREEURO", 250,
                  "C05NUMEROFT", "F12", "C06DATAFT", "15/03/23", "C07CODICESERVIZIO", "123456", "C08MODEROGAZIONE", "I - Istantanea",
                  "C09MODINCASSO", "B - Bonifico", "C10PAESEPAG", "FR")
-        Aggiungi("M_INTRA_2_BIS", "ID", intra2, "C01PROGRESSIVO", 1, "C02STATO", "AT", "C03CODICEIVA", "ATU1234567", "C04AMMONTAREEURO", 800,
+        TestDb.Aggiungi("M_INTRA_2_BIS", "ID", intra2, "C01PROGRESSIVO", 1, "C02STATO", "AT", "C03CODICEIVA", "ATU1234567", "C04AMMONTAREEURO", 800,
                  "C05AMMONTAREVALUTA", 0, "C06NATURATRANSA", "1", "C07NATURATRANSB", "1", "C08NOMENCLATURA", "87654321", "C09MASSANETTA", 5,
                  "C10UNITASUPPLEMENTARI", 0, "C11VALSTATEURO", 800, "C12CONCONS", "E", "C13MODOTRASP", 3, "C14PAESEPROV", "AT",
                  "C15PROVORIG", "AT", "C16PROVDEST", "MI")

@@ -39,10 +39,7 @@ Public Class ModelloTests
     End Sub
 
     Private Shared Function Leggi(Testo As String) As Object()
-        Dim Rs As New ADODB.Recordset
-        Rs.Open(Testo, basModulo.Base)
-        Leggi = Enumerable.Range(0, Rs.Fields.Count).Select(Function(i) Rs.Fields(i).Value).ToArray()
-        Rs.Close()
+        Return TestDb.Righe(Testo).First()
     End Function
 
     Private Shared Sub Esegui(Modello As frmModello, Metodo As String, ParamArray Argomenti() As Object)

@@ -17,19 +17,6 @@ Public Class StampaTests
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
     End Function
 
-    ''' <summary>Adds one row to the table, setting the named fields.</summary>
-    Private Function Aggiungi(tabella As String, ParamArray campi() As Object) As Object
-        Dim rs As New Recordset
-        rs.Open("SELECT * FROM " & tabella & " WHERE ID=0", basModulo.Base, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
-        rs.AddNew()
-        For i = 0 To campi.Length - 1 Step 2
-            rs.Fields(CStr(campi(i))).Value = campi(i + 1)
-        Next
-        rs.Update()
-        Aggiungi = rs.Fields("ID").Value
-        rs.Close()
-    End Function
-
     ''' <summary>Runs the print; the print-date dialog is accepted as proposed (today).</summary>
     Private Function Stampa(modelli As String, id As Object, cartella As String) As Boolean
         Dim esito As Boolean
@@ -51,12 +38,12 @@ Public Class StampaTests
     <Fact>
     Public Sub Intra1StampataConFrontespizioERigheBis()
         TestDb.Nuovo()
-        Dim id = Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Alfa Spa", "Nome", "", "PartitaIVA", "01234567890",
+        Dim id = TestDb.Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Alfa Spa", "Nome", "", "PartitaIVA", "01234567890",
                           "Persona", False, "DelegatoPartitaIVA", "", "DelegatoRagioneSociale", "", "TIPO", "C", "ANNO", "23", "PERIODICITA", "M",
                           "PERIODO", "03", "CONTENUTOELENCHI", "0", "CASIPARTICOLARI", "0", "NRIGHE1", 2, "NRIGHE2", 0, "NRIGHE3", 0, "NRIGHE4", 0,
                           "NRIGHE5", 0, "AMMONTARERIGHE1", 750, "AMMONTARERIGHE2", 0, "AMMONTARERIGHE3", 0, "AMMONTARERIGHE4", 0, "NRIFERIMENTO", 0)
         For Each riga In {New Object() {1, "DE", "123456789", 500}, New Object() {2, "FR", "98765432101", 250}}
-            Aggiungi("M_INTRA_1_BIS", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", riga(0), "C02STATO", riga(1),
+            TestDb.Aggiungi("M_INTRA_1_BIS", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", riga(0), "C02STATO", riga(1),
                      "C03CODICEIVA", riga(2), "C04AMMONTAREEURO", riga(3), "C05NATURATRANSA", "1", "C06NATURATRANSB", "1", "C07NOMENCLATURA", "84713000",
                      "C08MASSANETTA", 12, "C09UNITASUPPLEMENTARI", 0, "C10VALSTATEURO", riga(3), "C11CONCONS", "", "C12MODOTRASP", 3,
                      "C13PAESEDEST", riga(1), "C14PROVORIG", "MI", "C15PAESEORIG", "IT")
@@ -77,11 +64,11 @@ Public Class StampaTests
     <Fact>
     Public Sub Intra2RigaTerStampataDallaPrimaColonna()
         TestDb.Nuovo()
-        Dim id = Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Beta Spa", "Nome", "", "PartitaIVA", "01234567899",
+        Dim id = TestDb.Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Beta Spa", "Nome", "", "PartitaIVA", "01234567899",
                           "Persona", False, "DelegatoPartitaIVA", "", "DelegatoRagioneSociale", "", "TIPO", "A", "ANNO", "23", "PERIODICITA", "M",
                           "PERIODO", "03", "CONTENUTOELENCHI", "0", "CASIPARTICOLARI", "0", "NRIGHE1", 0, "NRIGHE2", 1, "NRIGHE3", 0, "NRIGHE4", 0,
                           "NRIGHE5", 0, "AMMONTARERIGHE1", 0, "AMMONTARERIGHE2", 300, "AMMONTARERIGHE3", 0, "AMMONTARERIGHE4", 0, "NRIFERIMENTO", 0)
-        Aggiungi("M_INTRA_2_TER", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", 1, "C02MESE", 2, "C03TRIMESTRE", 0,
+        TestDb.Aggiungi("M_INTRA_2_TER", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", 1, "C02MESE", 2, "C03TRIMESTRE", 0,
                  "C04ANNO", 22, "C05STATO", "DE", "C06CODICEIVA", "123456789", "C07SEGNO", "+", "C08AMMONTAREEURO", 300, "C09AMMONTAREVALUTA", 0,
                  "C10NATURATRANS", "1", "C11NOMENCLATURA", "84713000", "C12VALSTATEURO", 300)
         Dim cartella = CartellaNuova()
@@ -96,12 +83,12 @@ Public Class StampaTests
     <Fact>
     Public Sub Intra1BisDiPiuPagineStampaOgniRigaEIlTotale()
         TestDb.Nuovo()
-        Dim id = Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Alfa Spa", "Nome", "", "PartitaIVA", "01234567890",
+        Dim id = TestDb.Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Alfa Spa", "Nome", "", "PartitaIVA", "01234567890",
                           "Persona", False, "DelegatoPartitaIVA", "", "DelegatoRagioneSociale", "", "TIPO", "C", "ANNO", "23", "PERIODICITA", "M",
                           "PERIODO", "03", "CONTENUTOELENCHI", "0", "CASIPARTICOLARI", "0", "NRIGHE1", 18, "NRIGHE2", 0, "NRIGHE3", 0, "NRIGHE4", 0,
                           "NRIGHE5", 0, "AMMONTARERIGHE1", 18171, "AMMONTARERIGHE2", 0, "AMMONTARERIGHE3", 0, "AMMONTARERIGHE4", 0, "NRIFERIMENTO", 0)
         For i = 1 To 18
-            Aggiungi("M_INTRA_1_BIS", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", i, "C02STATO", "DE",
+            TestDb.Aggiungi("M_INTRA_1_BIS", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", i, "C02STATO", "DE",
                      "C03CODICEIVA", "IVA" & i, "C04AMMONTAREEURO", 1000 + i, "C05NATURATRANSA", "1", "C06NATURATRANSB", "1", "C07NOMENCLATURA", "84713000",
                      "C08MASSANETTA", 12, "C09UNITASUPPLEMENTARI", 0, "C10VALSTATEURO", 1000 + i, "C11CONCONS", "", "C12MODOTRASP", 3,
                      "C13PAESEDEST", "DE", "C14PROVORIG", "MI", "C15PAESEORIG", "IT")

@@ -6,17 +6,6 @@ Imports Intrastat2023.My
 
 Public Class TabelleTests
 
-    Private Shared Function Leggi(sql As String) As List(Of String)
-        Dim rs As New ADODB.Recordset, righe As New List(Of String)
-        rs.Open(sql, basModulo.Base, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockReadOnly)
-        Do Until rs.EOF
-            righe.Add(String.Join("|", Enumerable.Range(0, rs.Fields.Count).Select(Function(i) Convert.ToString(rs.Fields(i).Value, CultureInfo.InvariantCulture))))
-            rs.MoveNext()
-        Loop
-        rs.Close()
-        Return righe
-    End Function
-
     ''' <summary>Clicks a table button of frmModello's "Tabelle" page; returns the window it shows.</summary>
     Private Shared Function Apri(pulsante As String) As frmTabelle
         Dim voce = GetType(frmModello).GetProperty(pulsante, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(MyProject.Forms.frmModello)
@@ -49,16 +38,16 @@ Public Class TabelleTests
                     f.txtDato1.Text = descrizione
                     f.BarButtonItemSalva.PerformClick()
                     Dim riga = String.Join("|", {codice, codice2, descrizione}.Where(Function(v) v <> ""))
-                    Assert.Equal({riga}, Leggi(sql))
+                    Assert.Equal({riga}, TestDb.RigheTesto(sql))
 
                     Scegli(f, 0)
                     f.txtDato1.Text = descrizione & " Srl"
                     f.BarButtonItemSalva.PerformClick()
-                    Assert.Equal({riga & " Srl"}, Leggi(sql))
+                    Assert.Equal({riga & " Srl"}, TestDb.RigheTesto(sql))
 
                     Scegli(f, 0)
                     f.BarButtonItemElimina.PerformClick()
-                    Assert.Empty(Leggi(sql))
+                    Assert.Empty(TestDb.RigheTesto(sql))
                     Assert.Equal(0, f.GridViewTabelle.RowCount)
                     Assert.Equal({"Confermi eliminazione?"}, Finestre.Messaggi)
                 Finally
@@ -96,7 +85,7 @@ Public Class TabelleTests
                 f.txtDato1.Text = "Muller"
                 f.BarButtonItemSalva.PerformClick()
                 Assert.Equal({"Campo Codice IVA obbligatorio."}, Finestre.Messaggi)
-                Assert.Empty(Leggi("SELECT * FROM ANA_CLI_FOR"))
+                Assert.Empty(TestDb.RigheTesto("SELECT * FROM ANA_CLI_FOR"))
                 ' "Salvo le modifiche?" on closing: No.
                 Finestre.Rispondi(DialogResult.No)
                 f.Close()
