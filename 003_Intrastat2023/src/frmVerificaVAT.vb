@@ -407,9 +407,8 @@ Errore:
         End If
     End Sub
 
-    Private Sub frmVerificaVAT_Activated(sender As Object, e As EventArgs) Handles Me.Activated, Me.Shown
-        ' Activated fires every time the form regains focus (Shown too: without a window manager
-        ' Mono raises no Activated); the flag makes the check run only on
+    Private Sub frmVerificaVAT_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+        ' Activated fires every time the form regains focus; the flag makes the check run only on
         ' the first activation.
         If Not FrmGiàAttiva Then
             FrmGiàAttiva = True

@@ -359,6 +359,12 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property IconOptions As FormIconOptions
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Appearance As AppearanceObject
+
+        ''' <summary>A form shown is activated: without a window manager Mono raises no Activated, so it is raised here.</summary>
+        Protected Overrides Sub OnShown(e As EventArgs)
+            MyBase.OnShown(e)
+            If ActiveForm IsNot Me Then OnActivated(e)
+        End Sub
     End Class
 
     ''' <summary>Sets the form icon from an Image or an SVG image.</summary>
