@@ -140,8 +140,8 @@ Partial Public Class frmModello
                         With r
                             .BeginEdit()
                             ' The row was already added above, so Count includes it: with 3
-                            ' existing rows Count is 4 and the progressive becomes 5.
-                            .Item("C01PROGRESSIVO") = dsBis.Tables("M_INTRA_1_BIS").Rows.Count + 1
+                            ' existing rows Count is 4, the progressive of the new row.
+                            .Item("C01PROGRESSIVO") = dsBis.Tables("M_INTRA_1_BIS").Rows.Count
                             .Item("C02STATO") = Dato(2)
                             .Item("C03CODICEIVA") = Dato(3)
                             ' CDbl, CLng and CInt parse with the current culture and throw
@@ -169,7 +169,7 @@ Partial Public Class frmModello
                         dsTer.Tables("M_INTRA_1_TER").Rows.Add(rTer)
                         With rTer
                             .BeginEdit()
-                            .Item("C01PROGRESSIVO") = dsTer.Tables("M_INTRA_1_TER").Rows.Count + 1
+                            .Item("C01PROGRESSIVO") = dsTer.Tables("M_INTRA_1_TER").Rows.Count
                             .Item("C02MESE") = CInt(Dato(2))
                             .Item("C03TRIMESTRE") = CInt(Dato(3))
                             .Item("C04ANNO") = CInt(Dato(4))
@@ -190,7 +190,7 @@ Partial Public Class frmModello
                         dsQuater.Tables("M_INTRA_1_QUATER").Rows.Add(rQuater)
                         With rQuater
                             .BeginEdit()
-                            .Item("C01PROGRESSIVO") = dsQuater.Tables("M_INTRA_1_QUATER").Rows.Count + 1
+                            .Item("C01PROGRESSIVO") = dsQuater.Tables("M_INTRA_1_QUATER").Rows.Count
                             .Item("C02STATO") = Dato(2)
                             .Item("C03CODICEIVA") = Dato(3)
                             .Item("C04AMMONTAREEURO") = CDbl(Dato(4))
@@ -209,7 +209,7 @@ Partial Public Class frmModello
                         dsQuiquies.Tables("M_INTRA_1_QUINQUIES").Rows.Add(rQuiquies)
                         With rQuiquies
                             .BeginEdit()
-                            .Item("C01PROGRESSIVO") = dsQuiquies.Tables("M_INTRA_1_QUINQUIES").Rows.Count + 1
+                            .Item("C01PROGRESSIVO") = dsQuiquies.Tables("M_INTRA_1_QUINQUIES").Rows.Count
                             .Item("C02SEZDOGANALE") = Dato(2)
                             .Item("C03ANNO") = CInt(Dato(3))
                             .Item("C04PROTOCOLLO") = CLng(Dato(4))
@@ -232,7 +232,7 @@ Partial Public Class frmModello
                         dsSexsies.Tables("M_INTRA_1_SEXSIES").Rows.Add(rSexsies)
                     With rSexsies
                         .BeginEdit()
-                        .Item("C01PROGRESSIVO") = dsSexsies.Tables("M_INTRA_1_SEXSIES").Rows.Count + 1
+                        .Item("C01PROGRESSIVO") = dsSexsies.Tables("M_INTRA_1_SEXSIES").Rows.Count
                         .Item("C02STATO") = Dato(2)
                         .Item("C03CODICEIVA") = Dato(3)
                         .Item("C04TIPOOPERAZIONE") = Dato(4)
@@ -254,7 +254,7 @@ Partial Public Class frmModello
                         dsBis.Tables("M_INTRA_2_BIS").Rows.Add(r)
                         With r
                             .BeginEdit()
-                            .Item("C01PROGRESSIVO") = dsBis.Tables("M_INTRA_2_BIS").Rows.Count + 1
+                            .Item("C01PROGRESSIVO") = dsBis.Tables("M_INTRA_2_BIS").Rows.Count
                             .Item("C02STATO") = Dato(2)
                             .Item("C03CODICEIVA") = Dato(3)
                             .Item("C04AMMONTAREEURO") = CDbl(Dato(4))
@@ -280,7 +280,7 @@ Partial Public Class frmModello
                         dsTer.Tables("M_INTRA_2_TER").Rows.Add(rTer)
                         With rTer
                             .BeginEdit()
-                            .Item("C01PROGRESSIVO") = dsTer.Tables("M_INTRA_2_TER").Rows.Count + 1
+                            .Item("C01PROGRESSIVO") = dsTer.Tables("M_INTRA_2_TER").Rows.Count
                             .Item("C02MESE") = CInt(Dato(2))
                             .Item("C03TRIMESTRE") = CInt(Dato(3))
                             .Item("C04ANNO") = CInt(Dato(4))
@@ -300,7 +300,7 @@ Partial Public Class frmModello
                         dsQuater.Tables("M_INTRA_2_QUATER").Rows.Add(rQuater)
                         With rQuater
                             .BeginEdit()
-                            .Item("C01PROGRESSIVO") = dsQuater.Tables("M_INTRA_2_QUATER").Rows.Count + 1
+                            .Item("C01PROGRESSIVO") = dsQuater.Tables("M_INTRA_2_QUATER").Rows.Count
                             .Item("C02STATO") = Dato(2)
                             .Item("C03CODICEIVA") = Dato(3)
                             .Item("C04AMMONTAREEURO") = CDbl(Dato(4))
@@ -320,7 +320,7 @@ Partial Public Class frmModello
                         dsQuiquies.Tables("M_INTRA_2_QUINQUIES").Rows.Add(rQuiquies)
                         With rQuiquies
                             .BeginEdit()
-                            .Item("C01PROGRESSIVO") = dsQuiquies.Tables("M_INTRA_2_QUINQUIES").Rows.Count + 1
+                            .Item("C01PROGRESSIVO") = dsQuiquies.Tables("M_INTRA_2_QUINQUIES").Rows.Count
                             .Item("C02SEZDOGANALE") = Dato(2)
                             .Item("C03ANNO") = CInt(Dato(3))
                             .Item("C04PROTOCOLLO") = CLng(Dato(4))

@@ -119,6 +119,28 @@ Public Class ModelloTests
     End Sub
 
     <Fact>
+    Public Sub NuoveRigheNumerateDopoLUltima()
+        Finestre.Esegui(
+            Sub()
+                Dim Modello = ApriModello("C")
+                Try
+                    RigaBis(Modello, "1000")
+                    RigaBis(Modello, "2000")
+                    Assert.Equal({1, 2}, Modello.dsBis.Tables("M_INTRA_1_BIS").Rows.Cast(Of DataRow).Select(Function(r) CInt(r!C01PROGRESSIVO)))
+                    Modello.BarButtonItemSalva.PerformClick()
+                    Dim ID = CLng(Modello.lblID.Text)
+                    Modello.Dispose()
+                    Modello = ApriModello("C", ID, False)
+                    RigaBis(Modello, "3000")
+                    Assert.Equal(3, CInt(Modello.dsBis.Tables("M_INTRA_1_BIS").Rows(2)!C01PROGRESSIVO))
+                    SenzaErrori()
+                Finally
+                    Modello.Dispose()
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RigaQuaterCopiataPerLoStessoClienteEPerLaStessaFattura()
         Finestre.Esegui(
             Sub()
