@@ -6,6 +6,7 @@ Imports PdfSharpCore.Pdf.IO
 Namespace DevExpress.Pdf
 
     Public Class PdfDocumentProcessor
+        Implements IDisposable
 
         Private Interno As PdfSharpCore.Pdf.PdfDocument
         Private mDocument As PdfDocument
@@ -41,6 +42,10 @@ Namespace DevExpress.Pdf
             If Interno IsNot Nothing Then Interno.Dispose()
             Interno = Nothing
             mDocument = Nothing
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            CloseDocument()
         End Sub
 
     End Class

@@ -6,6 +6,7 @@ Imports PdfSharpCore.Fonts
 Namespace DevExpress.Pdf
 
     Public Class PdfGraphics
+        Implements IDisposable
 
         Private Class Scritta
             Public Testo As String
@@ -43,6 +44,10 @@ Namespace DevExpress.Pdf
                     Grafica.DrawString(s.Testo, Carattere, New XSolidBrush(XColor.FromArgb(s.Colore.ToArgb())), s.Punto.X, s.Punto.Y, XStringFormats.TopLeft)
                 Next
             End Using
+            Scritte.Clear()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
             Scritte.Clear()
         End Sub
 
