@@ -631,6 +631,10 @@ Partial Public Class clsCreaModelliDev
 
         SalvaFile(processor)
 
+        g.Dispose()
+        Font.Dispose()
+        processor.Dispose()
+
         ' Keeps the normal path from falling into the handler.
         Exit Sub
 ErrGestione:
@@ -644,6 +648,9 @@ ErrGestione:
         ' On "N" the method stops without drawing the remaining fields or saving, after restoring
         ' the default cursor.
         Cursor.Current = Cursors.Default
+        If g IsNot Nothing Then g.Dispose()
+        If Font IsNot Nothing Then Font.Dispose()
+        If processor IsNot Nothing Then processor.Dispose()
         Exit Sub
     End Sub
 
