@@ -36,13 +36,13 @@ Partial Public Class clsCreaModelliDev
             frmProg.Dispose()
 
             Windows.Forms.Cursor.Current = Cursors.Default
-            MsgBox("Creazione file PDF terminata.", vbInformation + vbOKOnly, "Creazione PDF")
+            If System.IO.File.Exists(NomeFile) Then MsgBox("Creazione file PDF terminata.", vbInformation + vbOKOnly, "Creazione PDF")
         End If
         Exit Sub
 ERR_StampaModello:
         ' Unless GestioneERRORE returns "N", execution resumes at the statement after the one that
-        ' failed. A failure in the naming loop or the save therefore does not stop the close and
-        ' the message.
+        ' failed. A failure in the naming loop or the save therefore does not stop the close; a
+        ' save that leaves no file shows no message.
         If GestioneERRORE(Err.Number, Err.Description, "DLLStampaModello - StampaDefinitivamente", False) <> "N" Then
             Resume Next
         End If
@@ -220,6 +220,9 @@ ERR_StampaModello:
         ' the last DrawString and come before SalvaFile.
         MyGraphics.AddToPageForeground(Page)
         SalvaFile(MyProcessor)
+        Stile.Dispose()
+        MyGraphics.Dispose()
+        MyProcessor.Dispose()
         Exit Sub
 
 ERR_STAMPAMODELLO:
