@@ -1017,6 +1017,8 @@ Partial Public Class clsCreaModelliDev
         ' Every DrawString must come before this line, and SalvaFile must come after it.
         gr.AddToPageForeground(FirstPage)
         SalvaFile(TemplateDoc)
+        gr.Dispose()
+        font1.Dispose()
 
         ' This keeps the normal path from running into the error handler.
         Exit Sub
@@ -1029,6 +1031,8 @@ CreaIntra1Allegato2Err:
         ' This is reached only when GestioneERRORE returns "N"; the normal path exits above
         ' without touching the cursor.
         Cursor.Current = Cursors.Default()
+        If gr IsNot Nothing Then gr.Dispose()
+        If font1 IsNot Nothing Then font1.Dispose()
     End Sub
 
 End Class
