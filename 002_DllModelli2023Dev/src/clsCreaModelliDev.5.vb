@@ -725,6 +725,7 @@ Partial Public Class clsCreaModelliDev
 
         '   salva il documento
         SalvaFile(objPDFDocumentProcessor)
+        RilasciaRisorse(objPDFDocumentProcessor, g, objFont1)
         ' Keeps a successful run from falling into errHandler.
         Exit Sub
 
@@ -740,8 +741,15 @@ errHandler:
         End If
         ' Reached only on the "N" path, because a successful run leaves at Exit Sub.
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        RilasciaRisorse(objPDFDocumentProcessor, g, objFont1)
 
 
+    End Sub
+
+    Private Sub RilasciaRisorse(objProcessor As PdfDocumentProcessor, objGraphics As PdfGraphics, objFont As Font)
+        If objGraphics IsNot Nothing Then objGraphics.Dispose()
+        If objFont IsNot Nothing Then objFont.Dispose()
+        If objProcessor IsNot Nothing Then objProcessor.Dispose()
     End Sub
 
 
