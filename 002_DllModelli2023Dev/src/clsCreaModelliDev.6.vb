@@ -639,6 +639,10 @@ Partial Public Class clsCreaModelliDev
 
         SalvaFile(doc)
 
+        g.Dispose()
+        f.Dispose()
+        doc.Dispose()
+
         ' Keeps the normal path from falling into the error handler.
         Exit Sub
 ERRORE:
@@ -647,6 +651,9 @@ ERRORE:
         ' ends without reaching SalvaFile.
         If GestioneERRORE(Err.Number, Err.Description, "DLLStampaModello - CreaIntra1Allegato4", False) <> "N" Then Resume Next
         Cursor.Current = Cursors.Default
+        If g IsNot Nothing Then g.Dispose()
+        If f IsNot Nothing Then f.Dispose()
+        If doc IsNot Nothing Then doc.Dispose()
     End Sub
 
 
