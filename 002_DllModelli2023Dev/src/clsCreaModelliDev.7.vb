@@ -754,6 +754,7 @@ Partial Public Class clsCreaModelliDev
 
         ' Saving is left to SalvaFile, which receives the processor holding the filled document.
         SalvaFile(MyDevExpressProcessor)
+        drawFont.Dispose()
 
         ' This stops a normal run from falling into the L0 block below.
         Exit Sub
@@ -767,6 +768,7 @@ L0:
         ' This line runs only on the error path that ends the method, when GestioneERRORE returns
         ' "N". A normal run leaves through the Exit Sub above and never reaches it.
         Cursor.Current = Cursors.Default
+        If drawFont IsNot Nothing Then drawFont.Dispose()
 
     End Sub
 
