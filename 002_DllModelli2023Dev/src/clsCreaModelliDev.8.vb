@@ -522,6 +522,7 @@ Partial Public Class clsCreaModelliDev
         ' Runs after AddToPageForeground, so the text drawn above is part of the document handed
         ' over for saving.
         SalvaFile(Documento)
+        RilasciaRisorse(Documento, Graphics, CarattereStampa)
 
         ' Keeps the normal path from falling into the error handler below.
         Exit Sub
@@ -530,6 +531,7 @@ Errore:
         ' statement after the failing one, so the remaining fields are still drawn and the file is
         ' still saved. Only "N" abandons the form.
         If GestioneERRORE(Err.Number, Err.Description, "DLLStampaModello - CreaIntra1Allegato6", False) <> "N" Then Resume Next
+        RilasciaRisorse(Documento, Graphics, CarattereStampa)
         ' Reached only when GestioneERRORE returns "N"; the cursor is reset on this path alone. A
         ' normal run leaves through Exit Sub without touching the cursor.
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -719,12 +721,14 @@ Errore:
         ' last DrawString and come before SalvaFile.
         Graphics.AddToPageForeground(pagina)
         SalvaFile(Documento)
+        RilasciaRisorse(Documento, Graphics, CarattereStampa)
 
         Exit Sub
 Errore:
         ' Same handling as CreaIntra1Allegato6: any answer but "N" resumes after the failing line
         ' and the document is still saved.
         If GestioneERRORE(Err.Number, Err.Description, "DLLStampaModello - CreaIntra2Allegato1", False) <> "N" Then Resume Next
+        RilasciaRisorse(Documento, Graphics, CarattereStampa)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
