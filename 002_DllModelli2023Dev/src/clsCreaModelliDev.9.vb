@@ -968,6 +968,9 @@ Partial Public Class clsCreaModelliDev
         ' SalvaFile receives the processor only after AddToPageForeground. Saving earlier would
         ' write the template without any of the text.
         SalvaFile(pdp)
+        If Not graph Is Nothing Then graph.Dispose()
+        If Not font Is Nothing Then font.Dispose()
+        If Not pdp Is Nothing Then pdp.Dispose()
 
         ' This exit keeps the normal path from falling into the handler. On this path the cursor
         ' is left untouched.
@@ -981,6 +984,9 @@ LABEL0:
         ' The cursor is reset only when the handler answers "N". In that case the method returns
         ' without saving anything.
         Cursor.Current = Cursors.Default
+        If Not graph Is Nothing Then graph.Dispose()
+        If Not font Is Nothing Then font.Dispose()
+        If Not pdp Is Nothing Then pdp.Dispose()
         Exit Sub
 
     End Sub
