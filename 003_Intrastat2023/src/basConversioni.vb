@@ -82,6 +82,7 @@ Errore_Renamed:
 
         ' The flag lives in the per-user settings under "Intrastat2023". Setting it to "Si" makes
         ' this whole step a no-op.
+        Try
         Cond = GetSetting("Intrastat2023", "Costanti", "Conversione2022", "No")
 
         If Cond <> "Si" Then
@@ -168,8 +169,21 @@ Errore_Renamed:
             ' missing). After that the copy is never attempted again.
             SaveSetting("Intrastat2023", "Costanti", "Conversione2022", "Si")
         End If
+        Finally
+            ChiudiRecordset(TRec)
+            ChiudiRecordset(AnagraficheOld)
+            ChiudiRecordset(AnagraficheNew)
+            If (BaseOld.State And ObjectStateEnum.adStateOpen) <> 0 Then BaseOld.Close()
+        End Try
 
 
+    End Sub
+
+    Private Sub ChiudiRecordset(ByVal Rs As ADODB.Recordset)
+        If (Rs.State And ObjectStateEnum.adStateOpen) <> 0 Then
+            If Rs.EditMode <> EditModeEnum.adEditNone Then Rs.CancelUpdate()
+            Rs.Close()
+        End If
     End Sub
 
     Private Sub Conversione()
@@ -291,6 +305,7 @@ Errore_Renamed:
         Catch ex As Exception
             VerificaEsistenzaTabella = False
         End Try
+        ChiudiRecordset(TL)
         TL = Nothing
     End Function
 

@@ -27,6 +27,12 @@ Namespace ADODB
             Sqlite = Nothing
         End Sub
 
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(Sqlite Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+            End Get
+        End Property
+
         Public Sub Execute(CommandText As String)
             Using cmd As SqliteCommand = Comando(CommandText, Nothing)
                 cmd.ExecuteNonQuery()

@@ -18,6 +18,7 @@ Namespace ADODB
         Private Pos As Integer
         Private Nuova As Boolean
         Private Modificati As New HashSet(Of Integer)
+        Private Originale As Object()      ' the current row as it was before its pending edit
         Private Aperto As Boolean
         Public ReadOnly Property Fields As Fields
 
@@ -81,6 +82,33 @@ Namespace ADODB
             If Modificati.Count > 0 Then Update()
             Aperto = False
             Righe.Clear()
+        End Sub
+
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(Aperto, ObjectStateEnum.adStateOpen, ObjectStateEnum.adStateClosed)
+            End Get
+        End Property
+
+        Public ReadOnly Property EditMode As EditModeEnum
+            Get
+                If Nuova Then Return EditModeEnum.adEditAdd
+                If Modificati.Count > 0 Then Return EditModeEnum.adEditInProgress
+                Return EditModeEnum.adEditNone
+            End Get
+        End Property
+
+        ''' <summary>Drops the pending edit: the row AddNew began, leaving the cursor past the last row, or the
+        ''' values written to the current row since its last Update.</summary>
+        Public Sub CancelUpdate()
+            If Nuova Then
+                Righe.RemoveAt(Pos)
+                Rowid.RemoveAt(Pos)
+            ElseIf Modificati.Count > 0 Then
+                Righe(Pos) = Originale
+            End If
+            Nuova = False
+            Modificati.Clear()
         End Sub
 
         Public ReadOnly Property EOF As Boolean
@@ -195,6 +223,7 @@ Namespace ADODB
         ''' <summary>The value is turned into the column's type, as Jet does ("" into a non-text column gives Null).</summary>
         Friend Sub Scrivi(Indice As Integer, Valore As Object)
             Leggi(Indice)
+            If Modificati.Count = 0 Then Originale = DirectCast(Righe(Pos).Clone(), Object())
             Dim t As Type = Tipi(Indice)
             If Valore Is Nothing OrElse IsDBNull(Valore) OrElse (t IsNot GetType(String) AndAlso TypeOf Valore Is String AndAlso Trim(CStr(Valore)) = "") Then
                 Valore = DBNull.Value
