@@ -385,8 +385,8 @@ Errore:
 
         If Minore = True Then
             If MajV < MajN Then GoTo FineControllo
-            If MinV < MinN Then GoTo FineControllo
-            If RevV < RevN Then GoTo FineControllo
+            If MinV < MinN Then If MajV <= MajN Then GoTo FineControllo
+            If RevV < RevN Then If MajV <= MajN Then If MinV <= MinN Then GoTo FineControllo
         Else
             If MajN < MajV Then GoTo FineControllo
             ' Minor counts only when N's major is not above V's. Revision counts only when neither
@@ -415,7 +415,7 @@ FineControllo:
         Select Case cStato
 
             ' Any code not listed, including an empty or non-EU one, counts as a euro country.
-            Case "BG", "CZ", "DK", "EE", "GB", "HR", "HU", "LV", "PL", "RO", "SE"
+            Case "BG", "CZ", "DK", "EE", "GB", "HU", "LV", "PL", "RO", "SE"
 
                 StatoConValutaEuro = False
 
