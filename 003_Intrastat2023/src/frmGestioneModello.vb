@@ -228,8 +228,9 @@ L0:
             'cerchiamo la sezione doganale immessa tra quelle in archivio 
             cmRec.Open("SELECT * FROM [SEZIONI_DOGANALI] WHERE CODICE='" & FmtSQLPar(txtSezioneDoganale.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
             If cmRec.EOF = True Then
+                cmRec.Close()
                 MsgBox("Il campo 'Sezione doganale' inesistente in archivio.", MsgBoxStyle.Exclamation, "Controllo")
-                txtProgressivoSede.Focus()
+                txtSezioneDoganale.Focus()
                 Return False
             End If
             cmRec.Close()
@@ -244,8 +245,9 @@ L0:
                         ''cerchiamo la sezione doganale immessa tra quelle in archivio 
                         cmRec.Open("SELECT * FROM [SEZIONI_DOGANALI] WHERE CODICE='" & FmtSQLPar(txtSezioneDoganale.Text) & "'", Base, ADODB.CursorTypeEnum.adOpenForwardOnly, ADODB.LockTypeEnum.adLockReadOnly)
                         If cmRec.EOF = True Then
+                            cmRec.Close()
                             MsgBox("Il campo 'Sezione doganale' inesistente in archivio.", MsgBoxStyle.Exclamation, "Controllo")
-                            txtProgressivoSede.Focus()
+                            txtSezioneDoganale.Focus()
                             Return False
                         End If
                         cmRec.Close()
@@ -635,6 +637,7 @@ L0:
                 cmRec.Update()
                 cmRec.MoveNext()
             Loop
+            cmRec.Close()
 
         ' This message is shown even when no return matched and nothing was changed.
         MsgBox("Dati anagrafici aggiornati.", MsgBoxStyle.Information, "Dati anagrafici")
