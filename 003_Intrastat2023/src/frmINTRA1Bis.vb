@@ -595,8 +595,8 @@ chestione:
             End If
         Else
             MsgBox("Dati insufficienti per fare il controllo del codice iva.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            If Trim(txtDato2.Text) <> "" Then txtDato2.Focus()
-            If Trim(txtDato3.Text) <> "" Then txtDato3.Focus()
+            If Trim(txtDato3.Text) = "" Then txtDato3.Focus()
+            If Trim(txtDato2.Text) = "" Then txtDato2.Focus()
         End If
 
         ' This covers every other path, including the ones where a message box was already shown.
@@ -605,8 +605,8 @@ chestione:
 
     Private Sub frmINTRA1Bis_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' When editing, Rigo has already filled the combo. Load fills it and copies the type from
-        ' frmModello only when Modifica is False.
-        If Modifica = False Then
+        ' frmModello only when the combo is still empty.
+        If cmbTipoCompilazione.Properties.Items.Count = 0 Then
             cmbTipoCompilazione.Properties.Items.AddRange(New Object() {"Nessun controllo", "Trimestrale", "Mensile per opzione", "Mensile minore 20 milioni di euro", "Mensile maggiore 20 milioni di euro", "Mensile solo dati statistici minore 20 milioni di euro", "Mensile solo dati statistici maggiore 20 milioni di euro"})
             cmbTipoCompilazione.Text = frmModello.cmbTipoCompilazione.Text
         End If
