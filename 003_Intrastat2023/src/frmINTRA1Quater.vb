@@ -271,6 +271,8 @@ gestioneErrore:
         Select Case GestioneERRORE(Err.Number, Err.Description, Me.Text & " ControllaDati", False)
             Case "N"
                 Resume Next
+            Case Else
+                ControllaDati = False
         End Select
 
     End Function
@@ -357,10 +359,10 @@ gestioneErrore:
             End If
         Else
             MsgBox("Dati insufficienti per fare il controllo del codice iva.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Controllo Partita IVA Europeo")
-            If Trim(txtDato2.Text) <> "" Then
+            If Trim(txtDato2.Text) = "" Then
                 txtDato2.Focus()
             End If
-            If Trim(txtDato3.Text) <> "" Then
+            If Trim(txtDato3.Text) = "" Then
                 txtDato3.Focus()
             End If
         End If
