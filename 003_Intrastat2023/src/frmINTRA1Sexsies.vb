@@ -318,10 +318,10 @@ Errore:
             End If
         Else
             MsgBox("Dati insufficienti per fare il controllo del codice iva.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            If Trim(txtDato2.Text) <> "" Then
+            If Trim(txtDato2.Text) = "" Then
                 txtDato2.Focus()
             End If
-            If Trim(txtDato3.Text) <> "" Then
+            If Trim(txtDato3.Text) = "" Then
                 txtDato3.Focus()
             End If
         End If
@@ -346,10 +346,10 @@ Errore:
             End If
         Else
             MsgBox("Dati insufficienti per fare il controllo del codice iva.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            If Trim(txtDato5.Text) <> "" Then
+            If Trim(txtDato5.Text) = "" Then
                 txtDato5.Focus()
             End If
-            If Trim(txtDato6.Text) <> "" Then
+            If Trim(txtDato6.Text) = "" Then
                 txtDato6.Focus()
             End If
         End If
