@@ -298,7 +298,7 @@ cmdHelp2.Click, cmdHelp3.Click, cmdHelp6.Click, cmdHelp7.Click, cmdHelp8.Click, 
             If txtDato4.Text <> 0 Then
                 If txtDato5.Text = 0 Then
                     MsgBox("Campo 'Ammontare delle operazioni in valuta' obbligatorio.", vbOKOnly + vbExclamation, "Controllo")
-                    txtDato4.Focus()
+                    txtDato5.Focus()
                     ControllaDati = False
                     Exit Function
                 End If
@@ -614,10 +614,10 @@ Errore:
             End If
         Else
             MsgBox("Dati insufficienti per fare il controllo del codice iva.", vbOKOnly + vbExclamation, "Controllo Partita IVA Europeo")
-            If Trim(txtDato2.Text) <> "" Then
+            If Trim(txtDato2.Text) = "" Then
                 txtDato2.Focus()
             End If
-            If Trim(txtDato3.Text) <> "" Then
+            If Trim(txtDato3.Text) = "" Then
                 txtDato3.Focus()
             End If
         End If
