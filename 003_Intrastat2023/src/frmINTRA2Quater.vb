@@ -243,7 +243,7 @@ Public Class frmINTRA2Quater
                         'Il campo ammontare delle operazioni in valuta è vuoto o zero.
                         'Allora è obbligatorio impostare il valore.
                         MsgBox("Campo 'Ammontare delle operazioni in valuta' obbligatorio.", MsgBoxStyle.Exclamation, "Controllo")
-                        txtDato4.Focus()
+                        txtDato5.Focus()
                         ControllaDati = False
                         Exit Function
                     End If
@@ -282,6 +282,7 @@ Public Class frmINTRA2Quater
         End If
         Exit Function
 Errore:
+        ControllaDati = False
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " ControllaDati", False) <> "N" Then
             'Resume Next
         End If
@@ -345,8 +346,8 @@ Errore:
             End If
         Else
             MsgBox("Dati insufficienti per fare il controllo del codice iva.", MsgBoxStyle.Exclamation, "Controllo Partita IVA Europeo")
-            If Trim(txtDato2.Text) <> "" Then txtDato2.Focus()
-            If Trim(txtDato3.Text) <> "" Then txtDato3.Focus()
+            If Trim(txtDato3.Text) = "" Then txtDato3.Focus()
+            If Trim(txtDato2.Text) = "" Then txtDato2.Focus()
         End If
         Me.Cursor = Cursors.Default
     End Sub
