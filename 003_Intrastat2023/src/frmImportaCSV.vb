@@ -349,9 +349,9 @@ Public Class frmImportaCSV
                 dato(6) = Trim(Mid(csvFile.GetCell(Indice, i), 1, 1))
                 i = i + 1
                 '-----------------
-                dato(7) = Trim(Mid(csvFile.GetCell(Indice, i), 1, 8))
-                ' The nomenclature is cut to 8 characters with its dots kept, so "8471.30.00"
-                ' becomes "8471.30." before the numeric test.
+                dato(7) = TogliSpazi(Trim(Mid(csvFile.GetCell(Indice, i), 1, 8)))
+                ' The nomenclature is cut to 8 characters and its separators are then removed, so
+                ' "8471.30.00" becomes "847130" before the numeric test.
                 i = i + 1
                 If Trim(dato(7)) = "" Then dato(7) = "0"
                 ' Unlike the amount, this value is only defaulted and not converted. A cell such
@@ -1389,10 +1389,13 @@ Public Class frmImportaCSV
 
 ErrSistema:
         ' Resume Next returns to the statement after the failing one. When GestioneERRORE returns
-        ' "N", the procedure ends here.
+        ' "N", the form is restored and the procedure ends here.
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " cmdImporta_Click", False) <> "N" Then
             Resume Next
         End If
+        InsRigoDaImportazione = False
+        Me.UseWaitCursor = False
+        Me.Enabled = True
 
     End Sub
 
