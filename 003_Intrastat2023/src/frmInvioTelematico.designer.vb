@@ -386,7 +386,7 @@ Partial Class frmInvioTelematico
         Me.udProgressivo.Items.Add("71")
         Me.udProgressivo.Items.Add("72")
         Me.udProgressivo.Items.Add("73")
-        Me.udProgressivo.Items.Add("77")
+        Me.udProgressivo.Items.Add("74")
         Me.udProgressivo.Items.Add("75")
         Me.udProgressivo.Items.Add("76")
         Me.udProgressivo.Items.Add("77")
