@@ -178,6 +178,7 @@ L0:
 
     Private Sub cmdTelematico_Click(sender As Object, e As EventArgs) Handles cmdTelematico.Click
         On Error GoTo L0
+        Dim objWriter As System.IO.StreamWriter = Nothing
 
         ' Checked before anything else, since every later CDate on txtData depends on a valid
         ' date.
@@ -311,7 +312,7 @@ L0:
 
                 ' With ASCII encoding, any character outside 7-bit ASCII in names or invoice
                 ' numbers is written as "?". Append is False, so the file starts empty.
-                Dim objWriter As New System.IO.StreamWriter(DirectoryFileTelematico, False, Encoding.ASCII) 'Definisce (apre) il file.
+                objWriter = New System.IO.StreamWriter(DirectoryFileTelematico, False, Encoding.ASCII) 'Definisce (apre) il file.
                 If TipoFileTelematico = True Then
                     objWriter.WriteLine(RecordLegGenerale) 'Scrive il record generale solo nel caso in cui l'utente possiede la versione telematica.
                 End If
@@ -910,6 +911,7 @@ L0:
                 FileClose(1)
                 objWriter.Close()
                 System.Windows.Forms.Cursor.Current = Cursors.Default
+                Me.Cursor = Cursors.Default
                 Me.Enabled = True
 
                 MsgBox("Creazione file terminata.", vbInformation + vbOKOnly, Me.Text)
@@ -928,6 +930,9 @@ L0:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " cmdTelematico_Click", False) = "N" Then
             Resume Next
         Else
+            If objWriter IsNot Nothing Then objWriter.Close()
+            Me.Cursor = Cursors.Default
+            Me.Enabled = True
 
         End If
 
@@ -1188,6 +1193,7 @@ L0:
                         NumeroRiferimentoModello = RSModelli2.Fields("NRiferimento").Value + 1
                     End If
                     RSModelli2.Close()
+                    Base2022.Close()
                 End If
 
             End If
