@@ -76,7 +76,7 @@ Partial Public Class frmModello
         If chkBarrareSeNoPrecMod.Checked = True And chkCessazione.Checked = True Then Casi = "9"
 
         ' An empty lblID means a new return. An ID with no matching row also gets a new record,
-        ' but lblID is only filled back in when it was empty.
+        ' and lblID is filled back in with the saved header's ID in either case.
         If lblID.Text = "" Then
             Rec1.Open("Select * FROM M_INTRA_FRONTESPIZIO", basModulo.Base, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
             Rec1.AddNew()
@@ -130,6 +130,7 @@ Partial Public Class frmModello
             End If
 
         End If
+        RecAna.Close()
 
         Rec1!RagioneSociale = Anagrafe(0)
         Rec1!Nome = Anagrafe(1)
@@ -181,11 +182,9 @@ Partial Public Class frmModello
 
 
         Rec1.Update()
-        ' Only a new header takes its ID from the record after Update. Every detail row below is
+        ' lblID takes the header's ID from the record after Update. Every detail row below is
         ' keyed by lblID, so this must run before any section is written.
-        If lblID.Text = "" Then
-            lblID.Text = Rec1!ID
-        End If
+        lblID.Text = Rec1!ID
 
         ' Rec1 is reused for every section table, so it has to be closed before each new Open.
         Rec1.Close()
@@ -635,6 +634,12 @@ Partial Public Class frmModello
 Errore:
         ' Unless the error routine answers "N", execution resumes after the failing statement.
         If basGestioneErrore.GestioneERRORE(Err.Number, Err.Description, Me.Text & " Salva", False) <> "N" Then Resume Next
+        If Rec1.State = ADODB.ObjectStateEnum.adStateOpen Then
+            If Rec1.EditMode <> ADODB.EditModeEnum.adEditNone Then Rec1.CancelUpdate()
+            Rec1.Close()
+        End If
+        Cursor = Cursors.Default
+        Me.Enabled = True
 
     End Sub
 
