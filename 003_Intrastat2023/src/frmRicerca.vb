@@ -283,11 +283,11 @@ Errore:
         ' The grid is bound to a DataSet table, so the row is a DataRowView and dr(n) reads
         ' columns by position.
         dr = GridViewRicerca.GetRow(Rows(0))
-        cValore = dr(0)
+        cValore = If(IsDBNull(dr(0)), "", dr(0))
 
         ' Column 0 is the default result. The branches below override it for the tables whose key
         ' sits elsewhere.
-        basModulo.RisultatoRicerca = dr(0)
+        basModulo.RisultatoRicerca = If(IsDBNull(dr(0)), "", dr(0))
         If TabellaRicerca = "ANA_CLI_FOR" Then
             basModulo.RisultatoRicerca = dr(0)
             basModulo.RisultatoRicerca1 = dr(1)
