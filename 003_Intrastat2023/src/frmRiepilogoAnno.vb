@@ -223,10 +223,12 @@ L0:
                 rsTmp.Close()
             Next
         End If
+        If Base.State <> ObjectStateEnum.adStateClosed Then Base.Close()
 
         Exit Sub
 L0:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " AggiornaAnnoPrecedente", False) <> "N" Then Resume Next
+        If Base.State <> ObjectStateEnum.adStateClosed Then Base.Close()
 
         ' These lines are reached only when GestioneERRORE returns "N".
         Cursor.Current = Cursors.Default
