@@ -425,6 +425,7 @@ Proseguo4:
         drRow.EndEdit()
 
 
+        If Base2.State = ObjectStateEnum.adStateOpen Then Base2.Close()
         Exit Sub
 ErrorHandler:
         ' As in Load, any answer but "N" resumes after the failing statement. Rows already added
@@ -434,6 +435,7 @@ ErrorHandler:
         End If
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Enabled = True
+        If Base2.State = ObjectStateEnum.adStateOpen Then Base2.Close()
 
     End Sub
 
