@@ -36,6 +36,8 @@ Public Class frmSceltaModello
             optModello1.Checked = False
         End If
 
+        If Rs.State = ADODB.ObjectStateEnum.adStateOpen Then Rs.Close()
+
         Exit Sub
 
 ERR_frmInfoErrori_Carica:
