@@ -62,6 +62,7 @@ Public Class frmVerificaVAT
         ' cursor until the end of the sub.
         Me.Enabled = False
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        Try
         'Controllo il grid
         Select Case cLista
             Case "1"
@@ -292,7 +293,7 @@ Public Class frmVerificaVAT
                 Case "5"
                     'TabSexsies
                     'Label
-                    frmModello.lblControlloPIVA5.Text = "Codici iva controllati: " & cGridView.RowCount & " Errati: " & cPIVAErrate & " Corretti: " & cGridView.RowCount - cPIVAErrate
+                    frmModello.lblControlloPIVA5.Text = "Codici iva controllati: " & cGridView.RowCount * 2 & " Errati: " & cPIVAErrate & " Corretti: " & cGridView.RowCount * 2 - cPIVAErrate
                     If cPIVAErrate > 0 Then
                         frmModello.lblControlloPIVA5.BackColor = System.Drawing.Color.Red
                     Else
@@ -304,8 +305,12 @@ Public Class frmVerificaVAT
         End If
 
 
-        Me.Enabled = True
-        Cursor.Current = System.Windows.Forms.Cursors.Default
+        Catch ex As Exception
+            GestioneERRORE(Err.Number, ex.Message, Text & " LanciaControlloVAT", False)
+        Finally
+            Me.Enabled = True
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+        End Try
     End Sub
     ''' <summary>
     ''' Accumulates over every ControllaDatiVat call of a run. Ricontrolla resets it, otherwise the
@@ -327,9 +332,9 @@ Public Class frmVerificaVAT
                 AggiungiRiga(CLng(cProgressivo), cstato, cCodiceIVA, cMotivazione)
             Else
 
-                ' SaltaControlloWeb stays True for the rest of the form's life, and Ricontrolla
-                ' does not clear it. Every later formally valid number is then listed and counted
-                ' as unavailable without calling the service.
+                ' SaltaControlloWeb stays True until Ricontrolla clears it. Every later formally
+                ' valid number of the run is then listed and counted as unavailable without
+                ' calling the service.
                 If SaltaControlloWeb = False Then
                     If Not cControlloVat.ControlloPartitaIVA(cstato, cCodiceIVA) Then
                         ' An empty error text means the service rejected the number. Any other
@@ -431,6 +436,7 @@ Errore:
         ' old ones.
         DataSetControlloVAT.Tables("ControlloVAT").Clear()
         cPIVAErrate = 0
+        SaltaControlloWeb = False
         LanciaControlloVAT()
     End Sub
 
