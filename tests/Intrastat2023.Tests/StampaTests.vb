@@ -81,6 +81,25 @@ Public Class StampaTests
     End Sub
 
     <Fact>
+    Public Sub Intra2RigaBisStampataDallaPrimaColonna()
+        TestDb.Nuovo()
+        Dim id = TestDb.Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Beta Spa", "Nome", "", "PartitaIVA", "01234567899",
+                          "Persona", False, "DelegatoPartitaIVA", "", "DelegatoRagioneSociale", "", "TIPO", "A", "ANNO", "23", "PERIODICITA", "M",
+                          "PERIODO", "03", "CONTENUTOELENCHI", "0", "CASIPARTICOLARI", "0", "NRIGHE1", 1, "NRIGHE2", 0, "NRIGHE3", 0, "NRIGHE4", 0,
+                          "NRIGHE5", 0, "AMMONTARERIGHE1", 300, "AMMONTARERIGHE2", 0, "AMMONTARERIGHE3", 0, "AMMONTARERIGHE4", 0, "NRIFERIMENTO", 0)
+        TestDb.Aggiungi("M_INTRA_2_BIS", "ID", id, "ANNO", "23", "PERIODICITA", "M", "PERIODO", "03", "C01PROGRESSIVO", 1, "C02STATO", "DE",
+                 "C03CODICEIVA", "123456789", "C04AMMONTAREEURO", 300, "C05AMMONTAREVALUTA", 0, "C06NATURATRANSA", "1", "C07NATURATRANSB", "1",
+                 "C08NOMENCLATURA", "84713000", "C09MASSANETTA", 12, "C10UNITASUPPLEMENTARI", 0, "C11VALSTATEURO", 300, "C12CONCONS", "",
+                 "C13MODOTRASP", 3, "C14PAESEPROV", "DE", "C15PROVORIG", "DE", "C16PROVDEST", "MI")
+        Dim cartella = CartellaNuova()
+
+        Assert.True(Stampa(ModelliDelProgramma(), id, cartella))
+        ' The row begins with its progressive, each of its fields under its own column.
+        Dim testo = TestoPdf(Path.Combine(cartella, "mod_intra.pdf"))
+        Assert.Matches("(?m)^\s*1\s+DE\s+123456789\s+300\s", testo)
+    End Sub
+
+    <Fact>
     Public Sub Intra1BisDiPiuPagineStampaOgniRigaEIlTotale()
         TestDb.Nuovo()
         Dim id = TestDb.Aggiungi("M_INTRA_FRONTESPIZIO", "CodiceAna", "1", "RagioneSociale", "Alfa Spa", "Nome", "", "PartitaIVA", "01234567890",
