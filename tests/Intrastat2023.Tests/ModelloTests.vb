@@ -183,6 +183,15 @@ Public Class ModelloTests
                     Assert.Equal(New String() {"3", "550", "Mod. INTRA-1 Quater (3)"},
                                  New String() {Modello.lblRighe3.Text, Modello.lblTot3.Text, Modello.TabNavigationPage3.Caption})
                     SenzaErrori()
+                    ' A blank amount is refused, and no row is added.
+                    Compila(Of frmINTRA1Quater)(Sub(f)
+                                                    f.txtDato4.Text = ""
+                                                    f.txtDato7.Text = "620100"
+                                                    f.cmbDato8.Text = "I - Istantanea"
+                                                    f.cmbDato9.Text = "B - Bonifico"
+                                                End Sub)
+                    Modello.ToolStripMenuItemNuovoRigoCliFor.PerformClick()
+                    Assert.Equal("3", Modello.lblRighe3.Text)
                 Finally
                     Modello.Dispose()
                 End Try
