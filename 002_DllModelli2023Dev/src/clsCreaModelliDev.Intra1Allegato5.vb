@@ -10,13 +10,13 @@ Partial Public Class clsCreaModelliDev
     ''' + 14*(k-1)). Dato(157) is the closing total.
     ''' </summary>
     Public Sub CreaIntra1Allegato5(ByVal Dato() As String)
-        ' Every failure, including an index outside Dato, jumps to L0. What happens next depends
+        ' Every failure, including an index outside Dato, jumps to Errore. What happens next depends
         ' on what GestioneERRORE returns there.
-        On Error GoTo L0
+        On Error GoTo Errore
 
         ' Dato(17) is the first column of the first row. If it is Nothing or empty, the method
         ' returns before the template is opened, so no file is written. A Dato with fewer than 18
-        ' elements fails here and goes to L0 instead.
+        ' elements fails here and goes to Errore instead.
         If IsNothing(Dato(17)) Then Exit Sub
         If Len(Dato(17)) = 0 Then Exit Sub
         Dim ProgB As Int16, ProgC As Int16
@@ -27,7 +27,7 @@ Partial Public Class clsCreaModelliDev
         Dim MyDevExpressProcessor As PdfDocumentProcessor = New PdfDocumentProcessor()
 
         ' The template is found by name under PathModelli. If it does not load, the failure goes
-        ' to L0 like any other.
+        ' to Errore like any other.
         MyDevExpressProcessor.LoadDocument(PathModelli + "\Allegato 5 Mod. INTRA-1 Quinques.pdf")
         Dim MyGraphics As PdfGraphics = MyDevExpressProcessor.CreateGraphics()
         Dim pages As IList(Of PdfPage) = MyDevExpressProcessor.Document.Pages
@@ -756,9 +756,9 @@ Partial Public Class clsCreaModelliDev
         SalvaFile(MyDevExpressProcessor)
         drawFont.Dispose()
 
-        ' This stops a normal run from falling into the L0 block below.
+        ' This stops a normal run from falling into the Errore block below.
         Exit Sub
-L0:
+Errore:
         ' If GestioneERRORE returns anything but "N", execution resumes at the statement after the
         ' one that failed. Later fields are still drawn and the file is still saved, with the
         ' failed field left blank. If it returns "N", the method ends here without saving.

@@ -20,7 +20,7 @@ Partial Public Class clsCreaModelliDev
         ' Every error, including an index past the end of Dato or a missing template, jumps to the
         ' handler at the bottom. It either resumes after the failing statement or leaves without
         ' saving.
-        On Error GoTo LABEL0
+        On Error GoTo Errore
         ' Dato(17) is the first field of the first invoice row, at x 34. If it is Nothing or
         ' empty, no PDF is opened or saved. A Dato with fewer than 18 entries fails here and goes
         ' to the handler.
@@ -976,7 +976,7 @@ Partial Public Class clsCreaModelliDev
         ' is left untouched.
         Exit Sub
 
-LABEL0:
+Errore:
         ' Any answer other than "N" resumes at the statement after the one that failed. One bad
         ' field, such as a Dato too short for its index, is skipped and the rest is still drawn
         ' and saved. The text passed here identifies this method in the error report.

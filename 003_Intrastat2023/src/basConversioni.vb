@@ -5,7 +5,7 @@ Module basConversioni
     Dim Fase As String = ""
 
     Public Function Conversioni() As Boolean
-        On Error GoTo Errore_Renamed
+        On Error GoTo Errore
         Dim TRec As New ADODB.Recordset
         Dim Ok As Boolean
         ' Each part is zero-padded to three digits. For example, version 2.1.5 gives "002001005".
@@ -58,7 +58,7 @@ Module basConversioni
 
         Conversioni = Ok
         Exit Function
-Errore_Renamed:
+Errore:
         ' When the handler returns anything other than "N", execution continues after the failing
         ' statement. A failure in either conversion step therefore still lets the version row be
         ' written. An error inside ConvertiDaIntrastat2022 comes here too, so its flag at 148 is

@@ -25,7 +25,7 @@ Public Class frmGestioneModello
 
 ' On a runtime error, if GestioneERRORE returns anything but "N", execution resumes at the
 ' statement after the failing one. Otherwise the sub ends.
-On Error GoTo L0
+On Error GoTo Errore
 
         Dim cmRec As New ADODB.Recordset
 
@@ -122,7 +122,7 @@ On Error GoTo L0
 
         Exit Sub
 
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, "frmGestioneModello_Load", False) <> "N" Then Resume Next
 
     End Sub
@@ -361,7 +361,7 @@ L0:
     End Sub
 
     Private Sub txtDelegatoPartitaIVA_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDelegatoPartitaIVA.LostFocus
-        On Error GoTo L0
+        On Error GoTo Errore
 
         Dim cmRec As New ADODB.Recordset
 
@@ -563,7 +563,7 @@ L0:
         End If
 
         Exit Sub
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " txtDelegatoPartitaIVA_LostFocus", False) <> "N" Then Resume Next
 
     End Sub
@@ -601,7 +601,7 @@ L0:
 
     Private Sub cmdAggiornaDatiAna_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAggiornaDatiAna.Click
 
-        On Error GoTo L0
+        On Error GoTo Errore
 
         Dim strIntestazione As String = ""
         Dim cmRec As New ADODB.Recordset
@@ -646,7 +646,7 @@ L0:
 
         Exit Sub
 
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " cmdAggiornaDatiAna_Click", False) <> "N" Then Resume Next
 
     End Sub

@@ -11,7 +11,7 @@ Public Class frmInvioTelematico
     End Sub
 
     Private Sub frmInvioTelematico_Load(sender As Object, e As EventArgs) Handles Me.Load
-        On Error GoTo L0
+        On Error GoTo Errore
 
         ' GetSetting returns the saved "0" or "1" text, converted to Boolean on assignment; the
         ' default 0 leaves the box unchecked.
@@ -19,7 +19,7 @@ Public Class frmInvioTelematico
         chkConDelegato.Checked = GetSetting("Intrastat2023", "Costanti", "chkConDelegato", 0)
         RiempiComboAbilitati()
         Exit Sub
-L0:
+Errore:
         ' A "N" answer from GestioneERRORE resumes at the statement after the failing one; any
         ' other answer ends the procedure.
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " frmInvioTelematico_Load", False) = "N" Then
@@ -39,7 +39,7 @@ L0:
     End Function
 
     Private Sub RichiamaModelli()
-        On Error GoTo L0
+        On Error GoTo Errore
         Dim FiltroInviati As String = "", Mese As String = ""
         Dim RSModelli As New ADODB.Recordset
         Dim Periodicita As String = "M"
@@ -154,7 +154,7 @@ L0:
             cmbCodiceUA.Focus()
         End If
         Exit Sub
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " RichiamaModelli", False) = "N" Then
             Resume Next
         Else
@@ -177,7 +177,7 @@ L0:
     End Sub
 
     Private Sub cmdTelematico_Click(sender As Object, e As EventArgs) Handles cmdTelematico.Click
-        On Error GoTo L0
+        On Error GoTo Errore
         Dim objWriter As System.IO.StreamWriter = Nothing
 
         ' Checked before anything else, since every later CDate on txtData depends on a valid
@@ -926,7 +926,7 @@ L0:
         End If
 
         Exit Sub
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " cmdTelematico_Click", False) = "N" Then
             Resume Next
         Else
@@ -978,7 +978,7 @@ L0:
     ''' needs the same query here, or the header count stops matching the lines written.
     ''' </summary>
     Private Function ContaRecord() As Long
-        On Error GoTo L0
+        On Error GoTo Errore
         Dim RSModelli As New ADODB.Recordset
         Dim i As Long
 
@@ -1051,7 +1051,7 @@ L0:
         Next
 
         Exit Function
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " ContaRecord", False) = "N" Then
             Resume Next
         Else
@@ -1093,7 +1093,7 @@ L0:
     ''' row is checked.
     ''' </summary>
     Private Function Controlladati() As Boolean
-        On Error GoTo L0
+        On Error GoTo Errore
 
         Controlladati = True
 
@@ -1125,7 +1125,7 @@ L0:
         End If
 
         Exit Function
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " Controlladati", False) = "N" Then
             Resume Next
         Else
@@ -1154,7 +1154,7 @@ L0:
     ''' highest value.
     ''' </summary>
     Private Function NumeroRiferimentoModello() As Int64
-        On Error GoTo L0
+        On Error GoTo Errore
         Dim RSModelli As New ADODB.Recordset
         Dim Where As String = ""
         If chkEntratel.Checked = True Then
@@ -1202,7 +1202,7 @@ L0:
         RSModelli.Close()
 
         Exit Function
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " NumeroRiferimentoModello", False) = "N" Then
             Resume Next
         Else
@@ -1217,7 +1217,7 @@ L0:
     ''' already made on that date give 3, shown as "03".
     ''' </summary>
     Private Function NumeroProgressivoInvio() As Integer
-        On Error GoTo L0
+        On Error GoTo Errore
         Dim RSModelli As New ADODB.Recordset
         Dim Where As String = ""
         If chkEntratel.Checked = True Then
@@ -1240,7 +1240,7 @@ L0:
         RSModelli.Close()
 
         Exit Function
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " NumeroProgressivoInvio", False) = "N" Then
             Resume Next
         Else
@@ -1276,7 +1276,7 @@ L0:
     End Sub
 
     Private Sub RiempiComboAbilitati()
-        On Error GoTo L0
+        On Error GoTo Errore
 
         cmbCodiceUA.Properties.Items.Clear()
         ' The blank first item at index 0 stands for no selection and is what SelectedIndex = 0
@@ -1350,7 +1350,7 @@ L0:
         End If
 
         Exit Sub
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " RiempiComboAbilitati", False) = "N" Then
             Resume Next
         Else
@@ -1383,7 +1383,7 @@ L0:
     ''' Generic mode prefers the delegate's name and falls back to company name plus Nome.
     ''' </summary>
     Private Function Denominazione(CodiceUAPIVA As String) As String
-        On Error GoTo L0
+        On Error GoTo Errore
 
         Denominazione = ""
         'Richiamo denominazione azienda da tabella anagrafiche.
@@ -1432,7 +1432,7 @@ L0:
         End If
 
         Exit Function
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " Denominazione", False) = "N" Then
             Resume Next
         Else

@@ -16,7 +16,7 @@ Public Class frmRiepilogoAnno
     Private Denominazione As String = ""
 
     Private Sub frmRiepilogoAnno_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        On Error GoTo L0
+        On Error GoTo Errore
         Dim RsDitta As New Recordset
 
         If CodAnaAziendaDaCercare <> "" Then
@@ -38,7 +38,7 @@ Public Class frmRiepilogoAnno
         End If
 
         Exit Sub
-L0:
+Errore:
         ' Any answer other than "N" resumes at the statement after the one that failed. "N" ends
         ' the Sub.
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " frmRiepilogoAnno_Load", False) <> "N" Then Resume Next
@@ -56,7 +56,7 @@ L0:
         End If
     End Sub
     Private Sub Aggiorna()
-        On Error GoTo L0
+        On Error GoTo Errore
         Dim ImportoRig1Intra1 As Double = 0
         Dim ImportoRig2Intra1 As Double = 0
         Dim ImportoRig3Intra1 As Double = 0
@@ -129,7 +129,7 @@ L0:
         Me.GridViewPeriodo.RefreshData()
 
         Exit Sub
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " Aggiorna", False) <> "N" Then Resume Next
 
         ' These lines are reached only when GestioneERRORE returns "N".
@@ -143,7 +143,7 @@ L0:
     End Sub
 
     Private Sub AggiornaAnnoPrecedente()
-        On Error GoTo L0
+        On Error GoTo Errore
         Dim ImportoRig1Intra1 As Double = 0
         Dim ImportoRig2Intra1 As Double = 0
         Dim ImportoRig3Intra1 As Double = 0
@@ -226,7 +226,7 @@ L0:
         If Base.State <> ObjectStateEnum.adStateClosed Then Base.Close()
 
         Exit Sub
-L0:
+Errore:
         If GestioneERRORE(Err.Number, Err.Description, Me.Text & " AggiornaAnnoPrecedente", False) <> "N" Then Resume Next
         If Base.State <> ObjectStateEnum.adStateClosed Then Base.Close()
 
