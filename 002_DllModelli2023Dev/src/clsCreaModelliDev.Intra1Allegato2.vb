@@ -1017,8 +1017,7 @@ Partial Public Class clsCreaModelliDev
         ' Every DrawString must come before this line, and SalvaFile must come after it.
         gr.AddToPageForeground(FirstPage)
         SalvaFile(TemplateDoc)
-        gr.Dispose()
-        font1.Dispose()
+        RilasciaRisorse(TemplateDoc, gr, font1)
 
         ' This keeps the normal path from running into the error handler.
         Exit Sub
@@ -1031,8 +1030,7 @@ CreaIntra1Allegato2Err:
         ' This is reached only when GestioneERRORE returns "N"; the normal path exits above
         ' without touching the cursor.
         Cursor.Current = Cursors.Default()
-        If gr IsNot Nothing Then gr.Dispose()
-        If font1 IsNot Nothing Then font1.Dispose()
+        RilasciaRisorse(TemplateDoc, gr, font1)
     End Sub
 
 End Class

@@ -754,7 +754,7 @@ Partial Public Class clsCreaModelliDev
 
         ' Saving is left to SalvaFile, which receives the processor holding the filled document.
         SalvaFile(MyDevExpressProcessor)
-        drawFont.Dispose()
+        RilasciaRisorse(MyDevExpressProcessor, MyGraphics, drawFont)
 
         ' This stops a normal run from falling into the Errore block below.
         Exit Sub
@@ -768,7 +768,7 @@ Errore:
         ' This line runs only on the error path that ends the method, when GestioneERRORE returns
         ' "N". A normal run leaves through the Exit Sub above and never reaches it.
         Cursor.Current = Cursors.Default
-        If drawFont IsNot Nothing Then drawFont.Dispose()
+        RilasciaRisorse(MyDevExpressProcessor, MyGraphics, drawFont)
 
     End Sub
 

@@ -1579,6 +1579,7 @@ Partial Public Class clsCreaModelliDev
         ' Receives the processor with the drawn page already attached; the file is only written if
         ' the method reaches this point.
         SalvaFile(DocumentProcessor)
+        RilasciaRisorse(DocumentProcessor, gr, FontStr)
 
         ' Leaves before the handler label, so a run without errors never calls GestioneERRORE.
         Exit Sub
@@ -1589,6 +1590,7 @@ gestioneErr:
         If GestioneERRORE(Err.Number, Err.Description, "DLLStampaModello - CreaIntra2Allegato5", False) <> "N" Then Resume Next
         ' Reached only when the handler returns "N"; it resets the cursor before the method ends.
         Cursor.Current = Cursors.Default
+        RilasciaRisorse(DocumentProcessor, gr, FontStr)
 
     End Sub
 
