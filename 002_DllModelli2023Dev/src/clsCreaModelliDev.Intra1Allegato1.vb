@@ -220,9 +220,7 @@ ERR_StampaModello:
         ' the last DrawString and come before SalvaFile.
         MyGraphics.AddToPageForeground(Page)
         SalvaFile(MyProcessor)
-        Stile.Dispose()
-        MyGraphics.Dispose()
-        MyProcessor.Dispose()
+        RilasciaRisorse(MyProcessor, MyGraphics, Stile)
         Exit Sub
 
 ERR_STAMPAMODELLO:

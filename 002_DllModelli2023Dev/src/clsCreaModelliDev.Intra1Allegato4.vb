@@ -639,9 +639,7 @@ Partial Public Class clsCreaModelliDev
 
         SalvaFile(doc)
 
-        g.Dispose()
-        f.Dispose()
-        doc.Dispose()
+        RilasciaRisorse(doc, g, f)
 
         ' Keeps the normal path from falling into the error handler.
         Exit Sub
@@ -651,9 +649,7 @@ ERRORE:
         ' ends without reaching SalvaFile.
         If GestioneERRORE(Err.Number, Err.Description, "DLLStampaModello - CreaIntra1Allegato4", False) <> "N" Then Resume Next
         Cursor.Current = Cursors.Default
-        If g IsNot Nothing Then g.Dispose()
-        If f IsNot Nothing Then f.Dispose()
-        If doc IsNot Nothing Then doc.Dispose()
+        RilasciaRisorse(doc, g, f)
     End Sub
 
 

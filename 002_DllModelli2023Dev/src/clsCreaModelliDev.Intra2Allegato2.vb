@@ -968,9 +968,7 @@ Partial Public Class clsCreaModelliDev
         ' SalvaFile receives the processor only after AddToPageForeground. Saving earlier would
         ' write the template without any of the text.
         SalvaFile(pdp)
-        If Not graph Is Nothing Then graph.Dispose()
-        If Not font Is Nothing Then font.Dispose()
-        If Not pdp Is Nothing Then pdp.Dispose()
+        RilasciaRisorse(pdp, graph, font)
 
         ' This exit keeps the normal path from falling into the handler. On this path the cursor
         ' is left untouched.
@@ -984,9 +982,7 @@ Errore:
         ' The cursor is reset only when the handler answers "N". In that case the method returns
         ' without saving anything.
         Cursor.Current = Cursors.Default
-        If Not graph Is Nothing Then graph.Dispose()
-        If Not font Is Nothing Then font.Dispose()
-        If Not pdp Is Nothing Then pdp.Dispose()
+        RilasciaRisorse(pdp, graph, font)
         Exit Sub
 
     End Sub

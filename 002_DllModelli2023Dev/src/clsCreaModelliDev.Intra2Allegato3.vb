@@ -661,9 +661,7 @@ Partial Public Class clsCreaModelliDev
     SalvaFile(oPdf)
 
 Fine:
-    If oGraphics IsNot Nothing Then oGraphics.Dispose()
-    If oFont IsNot Nothing Then oFont.Dispose()
-    If oPdf IsNot Nothing Then oPdf.Dispose()
+    RilasciaRisorse(oPdf, oGraphics, oFont)
     Exit Sub
 ' When GestioneERRORE returns "N", the method leaves through Fine without adding the drawing or
 ' saving. Any other answer resumes at the statement after the failing one, so a bad field is

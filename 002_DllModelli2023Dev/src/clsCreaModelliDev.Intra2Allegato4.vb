@@ -631,9 +631,7 @@ Partial Public Class clsCreaModelliDev
 
         SalvaFile(processor)
 
-        g.Dispose()
-        Font.Dispose()
-        processor.Dispose()
+        RilasciaRisorse(processor, g, Font)
 
         ' Keeps the normal path from falling into the handler.
         Exit Sub
@@ -648,9 +646,7 @@ ErrGestione:
         ' On "N" the method stops without drawing the remaining fields or saving, after restoring
         ' the default cursor.
         Cursor.Current = Cursors.Default
-        If g IsNot Nothing Then g.Dispose()
-        If Font IsNot Nothing Then Font.Dispose()
-        If processor IsNot Nothing Then processor.Dispose()
+        RilasciaRisorse(processor, g, Font)
         Exit Sub
     End Sub
 
