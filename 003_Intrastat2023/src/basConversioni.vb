@@ -179,7 +179,7 @@ Errore:
 
     End Sub
 
-    Private Sub ChiudiRecordset(ByVal Rs As ADODB.Recordset)
+    Public Sub ChiudiRecordset(ByVal Rs As ADODB.Recordset)
         If (Rs.State And ObjectStateEnum.adStateOpen) <> 0 Then
             If Rs.EditMode <> EditModeEnum.adEditNone Then Rs.CancelUpdate()
             Rs.Close()

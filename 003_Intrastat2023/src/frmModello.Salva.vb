@@ -634,10 +634,7 @@ Partial Public Class frmModello
 Errore:
         ' Unless the error routine answers "N", execution resumes after the failing statement.
         If basGestioneErrore.GestioneERRORE(Err.Number, Err.Description, Me.Text & " Salva", False) <> "N" Then Resume Next
-        If Rec1.State = ADODB.ObjectStateEnum.adStateOpen Then
-            If Rec1.EditMode <> ADODB.EditModeEnum.adEditNone Then Rec1.CancelUpdate()
-            Rec1.Close()
-        End If
+        ChiudiRecordset(Rec1)
         Cursor = Cursors.Default
         Me.Enabled = True
 

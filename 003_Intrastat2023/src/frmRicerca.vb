@@ -287,7 +287,7 @@ Errore:
 
         ' Column 0 is the default result. The branches below override it for the tables whose key
         ' sits elsewhere.
-        basModulo.RisultatoRicerca = If(IsDBNull(dr(0)), "", dr(0))
+        basModulo.RisultatoRicerca = cValore
         If TabellaRicerca = "ANA_CLI_FOR" Then
             basModulo.RisultatoRicerca = dr(0)
             basModulo.RisultatoRicerca1 = dr(1)
