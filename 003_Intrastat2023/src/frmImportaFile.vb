@@ -369,7 +369,7 @@ Public Class frmImportaFile
 
                                                             ' Name and customs fields come from the first
                                                             ' Anagrafiche row with this delegate VAT number.
-                                                            basModulo.SalvaAnagraficha("", "", "IT", aDati(10), False, CStr(MyR2.Fields("DelegatoRagioneSociale").Value), "IT", aDati(13), CStr(MyR2.Fields("CodiceUA").Value), CStr(MyR2.Fields("SezioneDoganale").Value), CStr(MyR2.Fields("ProgressivoSede").Value))
+                                                            basModulo.SalvaAnagraficha("", "", "IT", aDati(10), False, MyR2.Fields("DelegatoRagioneSociale").Value & "", "IT", aDati(13), MyR2.Fields("CodiceUA").Value & "", MyR2.Fields("SezioneDoganale").Value & "", MyR2.Fields("ProgressivoSede").Value & "")
                                                             AziendeImportate = True
 
                                                         Else

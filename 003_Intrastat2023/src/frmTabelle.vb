@@ -344,24 +344,24 @@ Errore:
                 ' the database. The description is set after the code so the grid value is the one
                 ' that stays.
                 lblID.Text = row(0)
-                txtDato0.Text = row(1)
-                txtDato1.Text = row(2)
+                txtDato0.Text = row(1) & ""
+                txtDato1.Text = row(2) & ""
             Case "ANA_CLI_FOR"
                 txtDato0.Text = row(0)
-                txtDato1.Text = row(2)
+                txtDato1.Text = row(2) & ""
                 txtDato2.Text = row(1)
             Case "NATURA_TRANS_B"
                 txtDato0.Text = row(0)
-                txtDato1.Text = row(2)
+                txtDato1.Text = row(2) & ""
                 txtDato2.Text = row(1)
             Case "PROVINCE"
                 txtDato0.Text = row(1)
-                txtDato1.Text = row(0)
+                txtDato1.Text = row(0) & ""
             Case Else
                 txtDato0.Text = row(0)
-                txtDato1.Text = row(1)
+                txtDato1.Text = row(1) & ""
                 If NCampi = 3 Then
-                    txtDato2.Text = row(2)
+                    txtDato2.Text = row(2) & ""
                 End If
         End Select
         AbilitaControlli(True)

@@ -66,6 +66,20 @@ Public Class ImportaFileTests
     End Sub
 
     <Fact>
+    Public Sub DelegatoGiaPresenteSenzaDatiDoganali()
+        TestDb.Nuovo()
+        basModulo.Base.Execute("INSERT INTO Anagrafiche (CodiceAna, PartitaIVA, DelegatoPartitaIVA) VALUES ('1', '01234567890', '11111111111')")
+        Dim z = New String("0"c, 13)
+        Finestre.Esegui(
+            Sub()
+                Importa({"EUROX09876543210000001000000C23M0309876543210" & "00" & "11111111111" & "00000" & z & "00000" & z & "00000" & z & "00000" & z & "00000"})
+                Assert.Empty(Finestre.Messaggi.Where(Function(m) m.StartsWith("Errore")))
+                MyProject.Forms.frmInputAzienda.Close()
+            End Sub)
+        Assert.Equal({"09876543210|11111111111||"}, TestDb.RigheTesto("SELECT PartitaIVA, DelegatoPartitaIVA, DelegatoRagioneSociale, CodiceUA FROM Anagrafiche WHERE CodiceAna<>'1'"))
+    End Sub
+
+    <Fact>
     Public Sub FileSenzaIntestazioneIntrastatRifiutato()
         TestDb.Nuovo()
         Finestre.Esegui(

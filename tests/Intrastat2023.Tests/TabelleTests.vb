@@ -76,6 +76,23 @@ Public Class TabelleTests
     End Sub
 
     <Fact>
+    Public Sub RigaSenzaDenominazioneScelta()
+        TestDb.Nuovo()
+        basModulo.Base.Execute("INSERT INTO ANA_CLI_FOR (CODICESTATO, CODICEIVA) VALUES ('DE', '123456789')")
+        Finestre.Esegui(
+            Sub()
+                Dim f = Apri("BarButtonItemTabellaAnagrafiche")
+                Try
+                    Scegli(f, 0)
+                    Assert.Equal({"DE", "", "123456789"}, {f.txtDato0.Text, f.txtDato1.Text, f.txtDato2.Text})
+                Finally
+                    Finestre.Rispondi(DialogResult.No)
+                    f.Close()
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AnagraficaSenzaCodiceIvaRifiutata()
         TestDb.Nuovo()
         Finestre.Esegui(
